@@ -50,7 +50,7 @@ Module awPDF
     ''' an already cancelled job.
     ''' </summary>
     Public Declare Function awPDF_CheckStatus Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByRef Status As Integer, ByRef ServerQueue As Integer, ByRef ErrorCode As Integer, ByRef ErrorMsg As String) As Integer
+        ByRef Status As Integer, ByRef ServerQueue As Integer, ByRef ErrorCode As Integer, <MarshalAs(UnmanagedType.LPStr)> ByRef ErrorMsg As String) As Integer
 
     ''' <summary>
     ''' Status is ByRef. The form then polls awPDF_CheckStatus until Status is 10.
@@ -65,7 +65,7 @@ Module awPDF
     ''' A ByRef String lets the DLL hand a string back to the caller.
     ''' </summary>
     Public Declare Function awPDF_GetHost Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByRef Host As String) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByRef Host As String) As Integer
 
     Public Declare Function awPDF_GetPortNo Lib "awPDF.dll" (ByVal SessionID As Integer, _
         ByRef PortNo As Integer) As Integer
@@ -74,16 +74,16 @@ Module awPDF
         ByRef MaxFileSize As Integer) As Integer
 
     Public Declare Function awPDF_GetServerVersion Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByRef ServerVersion As String) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByRef ServerVersion As String) As Integer
 
     Public Declare Function awPDF_GetServerInterfaceVersion Lib "awPDF.dll" (ByVal SessionID As Integer, _
         ByRef ServerInterfaceVersion As Integer) As Integer
 
     Public Declare Function awPDF_GetServerDriverVersion Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByRef ServerDriverVersion As String) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByRef ServerDriverVersion As String) As Integer
 
     Public Declare Function awPDF_GetServerCADVersion Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByRef ServerCADVersion As String) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByRef ServerCADVersion As String) As Integer
 
     Public Declare Function awPDF_GetServerCADDefaultColorMode Lib "awPDF.dll" (ByVal SessionID As Integer, _
         ByRef ServerCADDefaultColorMode As Integer) As Integer
@@ -91,7 +91,7 @@ Module awPDF
     ''' <summary>
     ''' Takes no session, so it can be called before connecting.
     ''' </summary>
-    Public Declare Function awPDF_GetLibraryVersion Lib "awPDF.dll" (ByRef LibraryVersion As String) As Integer
+    Public Declare Function awPDF_GetLibraryVersion Lib "awPDF.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef LibraryVersion As String) As Integer
 
     Public Declare Function awPDF_GetLibraryInterfaceVersion Lib "awPDF.dll" (ByRef LibraryInterfaceVersion As Integer) As Integer
 
