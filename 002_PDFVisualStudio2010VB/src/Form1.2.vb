@@ -185,7 +185,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' All five status labels start empty before the library is touched.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.lblStatus1.Text = ""
         Me.lblStatus2.Text = ""
         Me.lblStatus3.Text = ""
@@ -204,7 +204,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         'ライブラリの解放
         Dim RetLibraryErr As Integer = awPDF.awPDF_DisposeLibrary()
         ' A nonzero code from disposal is only reported in a message box. The form has already

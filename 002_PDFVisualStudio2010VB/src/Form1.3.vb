@@ -51,7 +51,7 @@ Partial Public Class Form1
         '［切断］ボタン押下処理
         Dim Res As Integer
         ' On failure the controls stay as they were, so the form still acts as connected.
-        Res = awPDF_DisconnectServer(SID)
+        Res = awPDF.awPDF_DisconnectServer(SID)
         If Res = 0 Then
             ' コンポーネント終了に成功した場合の処理
             txtHost.Enabled = True
@@ -446,7 +446,7 @@ Partial Public Class Form1
         End If
 
         'ファイル結合クリア実行
-        Res = awPDF_CombineClearFiles(SID)
+        Res = awPDF.awPDF_CombineClearFiles(SID)
         ' Clearing comes before the adds below on every click; a failure here stops before any
         ' file is added.
         If Res <> 0 Then

@@ -142,7 +142,7 @@ Partial Public Class Form1
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
         If RetVal = 0 Then
-            MsgBox("""" & ConfigFileName & "に保存されました。")
+            MsgBox("""" & ConfigFileName & """に保存されました。")
         Else
             MsgBox("エラーが発生しました。" & vbCrLf & vbCrLf & "ErrCode : " & RetVal.ToString)
         End If

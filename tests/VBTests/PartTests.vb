@@ -228,3 +228,10 @@ Public Class Part001Tests
         MyBase.New(New PDF変換サンプル_VisualStudio2003VB_.Form1())
     End Sub
 End Class
+
+Public Class Part002Tests
+    Inherits PartTests
+    Public Sub New()
+        MyBase.New(New PDF変換サンプル_VisualStudio2010VB_.Form1())
+    End Sub
+End Class
