@@ -1,6 +1,7 @@
 using System;
 using System.Drawing;
 using System.ComponentModel;
+using System.IO;
 using System.Windows.Forms;
 
 namespace PDFVisualStudio2003C
@@ -175,6 +176,9 @@ namespace PDFVisualStudio2003C
     /// 必要なデザイナ変数です。
     /// </summary>
     private System.ComponentModel.Container components = null;
+
+    public int SID;             // セッションID
+    public bool CancelFlg;      // キャンセルフラグ
 
     /// <summary>
     /// InitializeComponent must run before any control is touched, including in Form1_Load.
@@ -1558,6 +1562,15 @@ namespace PDFVisualStudio2003C
     }
         #endregion
 
+    /// <summary>
+    /// アプリケーションのメイン エントリ ポイントです。
+    /// </summary>
+    [STAThread]
+    static void Main()
+    {
+      Application.Run(new Form1());
+    }
+
         // サーバー情報取得
         private void GetServerLibraryInfo( int flg )
         {
@@ -1565,5 +1578,335 @@ namespace PDFVisualStudio2003C
             // overload. Callers that need another value must call that overload directly.
             GetServerLibraryInfo( flg, 0);
         }
+
+    // サーバー情報・ライブラリ情報を取得します(サーバー情報は flg が 1 の場合のみ)
+    private void GetServerLibraryInfo( int flg, int sessionId )
+    {
+      string host = null, serverVer = null, driverVer = null, cadVer = null, libVer = null;
+      int portNo = 0, maxFileSize = 0, serverIfVer = 0, colorMode = 0, libIfVer = 0;
+      lblServerInfo.Text = "";
+      lblLibraryInfo.Text = "";
+      // 項目ごとに取得し、失敗した項目にはエラーコードを表示します。項目の間は空行で区切ります
+      if (flg == 1)
+      {
+        lblServerInfo.Text = String.Join("\r\n\r\n", new string[] {
+          InfoEntry("ホスト名", awPDF.awPDF_GetHost(sessionId, ref host), host),
+          InfoEntry("ポート番号", awPDF.awPDF_GetPortNo(sessionId, ref portNo), portNo),
+          InfoEntry("最大ファイルサイズ", awPDF.awPDF_GetMaxFileSize(sessionId, ref maxFileSize), maxFileSize),
+          InfoEntry("サーバーバージョン", awPDF.awPDF_GetServerVersion(sessionId, ref serverVer), serverVer),
+          InfoEntry("サーバーインターフェースバージョン", awPDF.awPDF_GetServerInterfaceVersion(sessionId, ref serverIfVer), serverIfVer),
+          InfoEntry("ドライババージョン", awPDF.awPDF_GetServerDriverVersion(sessionId, ref driverVer), driverVer),
+          InfoEntry("CADバージョン", awPDF.awPDF_GetServerCADVersion(sessionId, ref cadVer), cadVer),
+          InfoEntry("CADデフォルトカラーモード", awPDF.awPDF_GetServerCADDefaultColorMode(sessionId, ref colorMode), colorMode) });
+      }
+      // ライブラリ情報はセッション不要のため常に取得します
+      lblLibraryInfo.Text = String.Join("\r\n\r\n", new string[] {
+        InfoEntry("ライブラリバージョン", awPDF.awPDF_GetLibraryVersion(ref libVer), libVer),
+        InfoEntry("ライブラリインターフェースバージョン", awPDF.awPDF_GetLibraryInterfaceVersion(ref libIfVer), libIfVer) });
+    }
+
+    // 情報の1項目(「名前：値」または「名前：取得に失敗しました。 ErrCode：nnn」)
+    private static string InfoEntry(string name, int ret, object value)
+    {
+      return name + "：" + (ret == 0 ? value : "取得に失敗しました。 ErrCode：" + ret);
+    }
+
+    // フォームの読み込み時
+    private void Form1_Load(object sender, System.EventArgs e)
+    {
+      // ステータス表示用ラベルを初期化します
+      foreach (Label lbl in new Label[] { lblStatus1, lblStatus2, lblStatus3, lblStatus4, lblStatus5 }) lbl.Text = "";
+      // AccelerPDF Server Easy Editionライブラリを初期化します
+      int ret = awPDF.awPDF_InitializeLibrary();
+      if (ret != awConst.AWPDF_SUCCESS)
+        MessageBox.Show("エラーが発生しました。\r\nErrCode : " + ret);
+      else
+        GetServerLibraryInfo(0, 0);     // PDF変換エンジンの情報を取得(未接続)
+    }
+
+    // フォームのクローズ時
+    private void Form1_Closed(object sender, System.EventArgs e)
+    {
+      // AccelerPDF Server Easy Editionライブラリを解放します
+      int ret = awPDF.awPDF_DisposeLibrary();
+      if (ret != awConst.AWPDF_SUCCESS)
+        MessageBox.Show("エラーが発生しました。\r\n\r\nErrCode : " + ret);
+    }
+
+    // 接続ボタンクリック時
+    private void btnConnect_Click(object sender, System.EventArgs e)
+    {
+      // PDF変換エンジンを利用するコネクションIDを初期化し、接続します(ポート番号が空欄なら 0)
+      SID = -1;
+      int ret = awPDF.awPDF_ConnectServer(txtHost.Text, txtPortNo.Text == "" ? 0 : int.Parse(txtPortNo.Text), ref SID);
+      if (ret != awConst.AWPDF_SUCCESS)
+        MessageBox.Show("エラーが発生しました。\r\n\r\nErrCode : " + ret);
+      else
+        SetConnected(true);
+    }
+
+    // 切断ボタンクリック時
+    private void btnDisconnect_Click(object sender, System.EventArgs e)
+    {
+      int ret = awPDF.awPDF_DisconnectServer(SID);
+      if (ret != awConst.AWPDF_SUCCESS)
+        MessageBox.Show("エラーが発生しました。\r\n\r\nErrCode : " + ret);
+      else
+        SetConnected(false);
+    }
+
+    // 接続中/未接続に合わせてコントロールを切り替え、PDF変換エンジンの情報を取得します
+    private void SetConnected(bool connected)
+    {
+      txtHost.Enabled = !connected;
+      txtHost.BackColor = connected ? SystemColors.Control : SystemColors.Window;
+      txtPortNo.Enabled = !connected;
+      txtPortNo.BackColor = txtHost.BackColor;
+      btnConnect.Enabled = !connected;
+      btnDisconnect.Enabled = connected;
+      foreach (Button btn in new Button[] { btnConvert, btnCombine, btnRotate, btnDelete, btnRemoveSecurity, btnGetServerSetting }) btn.Enabled = connected;
+      foreach (Label lbl in new Label[] { lblStatus1, lblStatus2, lblStatus3, lblStatus4, lblStatus5 }) lbl.Text = "";
+      GetServerLibraryInfo(connected ? 1 : 0, connected ? SID : 0);
+    }
+
+    // 設定ファイル使用チェックボックスクリック時(cbConfigFile1, cbConfigFile2)
+    private void cbConfigFile1_Click(object sender, System.EventArgs e)
+    {
+      // 設定ファイル・パスワード欄をチェックに合わせて使用可/グレーアウトにします
+      bool on = ((CheckBox)sender).Checked;
+      Control[] ctls = sender == cbConfigFile1
+        ? new Control[] { txtConfigFile1, btnRefConfig1, txtOwnerPassword1, txtUserPassword1 }
+        : new Control[] { txtConfigFile2, btnRefConfig2, txtOwnerPassword2, txtUserPassword2 };
+      foreach (Control ctl in ctls)
+      {
+        if (ctl is TextBox) ctl.BackColor = on ? SystemColors.Window : SystemColors.Control;
+        ctl.Enabled = on;
+      }
+    }
+
+    // 参照ボタンクリック時(対象ファイル・設定ファイル)
+    private void btnRefTarget1_Click(object sender, System.EventArgs e)
+    {
+      // ダイアログボックスのフィルタ設定
+      if (sender == btnRefConfig1 || sender == btnRefConfig2)
+        OpenFileDlg.Filter = "変換設定ファイル (*.pcf)|*.pcf|すべてのファイル (*.*)|*.*";
+      else if (sender == btnRefTarget3 || sender == btnRefTarget4 || sender == btnRefTarget5)
+        OpenFileDlg.Filter = "PDFファイル (*.pdf)|*.pdf";
+      else
+        OpenFileDlg.Filter = "すべてのファイル (*.*)|*.*";
+      OpenFileDlg.ShowDialog();
+      if (OpenFileDlg.FileName == "") return;
+
+      // 選択したファイルを表示するテキストボックスと、出力ファイル名のテキストボックス
+      TextBox txtTarget = null, txtSave = null;
+      if (sender == btnRefTarget1) { txtTarget = txtTargetFile1; txtSave = txtSaveFile1; }
+      else if (sender == btnRefConfig1) txtTarget = txtConfigFile1;
+      else if (sender == btnRefTarget2_1) { txtTarget = txtTargetFile2_1; txtSave = txtSaveFile2; }
+      else if (sender == btnRefTarget2_2) { txtTarget = txtTargetFile2_2; txtSave = txtSaveFile2; }
+      else if (sender == btnRefTarget2_3) { txtTarget = txtTargetFile2_3; txtSave = txtSaveFile2; }
+      else if (sender == btnRefConfig2) txtTarget = txtConfigFile2;
+      else if (sender == btnRefTarget3) { txtTarget = txtTargetFile3; txtSave = txtSaveFile3; }
+      else if (sender == btnRefTarget4) { txtTarget = txtTargetFile4; txtSave = txtSaveFile4; }
+      else if (sender == btnRefTarget5) { txtTarget = txtTargetFile5; txtSave = txtSaveFile5; }
+      txtTarget.Text = OpenFileDlg.FileName;
+      if (txtSave == null) return;
+      // 拡張子を.pdfにしたファイルが存在していたら(1).pdfに。なければ.pdf
+      string file = txtTarget.Text;
+      if (File.Exists(Path.ChangeExtension(file, ".pdf")))
+        txtSave.Text = Path.GetDirectoryName(file) + "\\" + Path.GetFileNameWithoutExtension(file) + "(1)" + ".pdf";
+      else
+        txtSave.Text = Path.ChangeExtension(file, ".pdf");
+    }
+
+    // 保存先参照ボタンクリック時
+    private void btnRefSaveFile1_Click(object sender, System.EventArgs e)
+    {
+      SaveFileDlg.Filter = "PDFファイル (*.pdf)|*.pdf";
+      SaveFileDlg.DefaultExt = "pdf";
+      SaveFileDlg.ShowDialog();
+      if (SaveFileDlg.FileName == "") return;
+      if (sender == btnRefSaveFile1) txtSaveFile1.Text = SaveFileDlg.FileName;
+      else if (sender == btnRefSaveFile2) txtSaveFile2.Text = SaveFileDlg.FileName;
+      else if (sender == btnSaveFile3) txtSaveFile3.Text = SaveFileDlg.FileName;
+      else if (sender == btnRefSaveFile4) txtSaveFile4.Text = SaveFileDlg.FileName;
+      else if (sender == btnRefSaveFile5) txtSaveFile5.Text = SaveFileDlg.FileName;
+    }
+
+    // PDF変換
+    private void btnConvert_Click(object sender, System.EventArgs e)
+    {
+      BeginJob(btnConvert, btnCancel1, lblStatus1);
+      // 設定ファイルの反映、または設定項目のクリア
+      if (StartFailed(cbConfigFile1.Checked
+          ? awPDF.awPDF_LoadConfigFile(SID, txtConfigFile1.Text, txtOwnerPassword1.Text, txtUserPassword1.Text)
+          : awPDF.awPDF_ClearConfigFile(SID), btnConvert, btnCancel1, "エラーが発生しました。\r\n\r\nErrCode : ")) return;
+      WaitJob(awPDF.awPDF_ConvertToPDF(SID, txtTargetFile1.Text, txtSaveFile1.Text, cbOverWrite1.Checked),
+        btnConvert, btnCancel1, lblStatus1, "PDF変換が完了しました。");
+    }
+
+    // ファイル結合
+    private void btnCombine_Click(object sender, System.EventArgs e)
+    {
+      BeginJob(btnCombine, btnCancel2, lblStatus2);
+      // 設定ファイルの反映、または設定項目のクリア
+      if (StartFailed(cbConfigFile2.Checked
+          ? awPDF.awPDF_LoadConfigFile(SID, txtConfigFile2.Text, txtOwnerPassword2.Text, txtUserPassword2.Text)
+          : awPDF.awPDF_ClearConfigFile(SID), btnCombine, btnCancel2, "エラーが発生しました。\r\n\r\nErrCode : ")) return;
+      // 変換対象リストを初期化し、空欄でない対象ファイルを1行目から順に追加します
+      int ret = awPDF.awPDF_CombineClearFiles(SID);
+      foreach (TextBox txt in new TextBox[] { txtTargetFile2_1, txtTargetFile2_2, txtTargetFile2_3 })
+        if (ret == awConst.AWPDF_SUCCESS && txt.Text != "") ret = awPDF.awPDF_CombineAddFile(SID, txt.Text);
+      if (StartFailed(ret, btnCombine, btnCancel2, "エラーが発生しました。")) return;
+      WaitJob(awPDF.awPDF_CombineExecute(SID, txtSaveFile2.Text, cbOverWrite2.Checked),
+        btnCombine, btnCancel2, lblStatus2, "ファイル結合が完了しました。");
+    }
+
+    // ページ回転
+    private void btnRotate_Click(object sender, System.EventArgs e)
+    {
+      BeginJob(btnRotate, btnCancel3, lblStatus3);
+      // 回転角度(左に90°は270、180°、右に90°は90)
+      int angle = rbRotateAngle1.Checked ? 270 : rbRotateAngle2.Checked ? 180 : rbRotateAngle3.Checked ? 90 : 0;
+      WaitJob(awPDF.awPDF_RotatePages(SID, txtTargetFile3.Text, txtSaveFile3.Text, cbOverWrite3.Checked, txtPageRange3.Text,
+          angle, txtRotatePassword.Text, cbRemoveSecurity3.Checked),
+        btnRotate, btnCancel3, lblStatus3, "ページ回転が完了しました。");
+    }
+
+    // ページ削除
+    private void btnDelete_Click(object sender, System.EventArgs e)
+    {
+      BeginJob(btnDelete, btnCancel4, lblStatus4);
+      WaitJob(awPDF.awPDF_DeletePages(SID, txtTargetFile4.Text, txtSaveFile4.Text, cbOverWrite4.Checked, txtPageRange4.Text,
+          txtDeletePassword.Text, cbRemoveSecurity4.Checked),
+        btnDelete, btnCancel4, lblStatus4, "ページ削除が完了しました。");
+    }
+
+    // セキュリティ解除
+    private void btnRemoveSecurity_Click(object sender, System.EventArgs e)
+    {
+      BeginJob(btnRemoveSecurity, btnCancel5, lblStatus5);
+      WaitJob(awPDF.awPDF_RemoveSecurity(SID, txtTargetFile5.Text, txtSaveFile5.Text, cbOverWrite5.Checked, txtSecurityPassword.Text),
+        btnRemoveSecurity, btnCancel5, lblStatus5, "セキュリティ解除が完了しました。");
+    }
+
+    // ジョブ開始時: 実行ボタンを使用不可、キャンセルボタンを使用可にし、キャンセルフラグを初期化します
+    private void BeginJob(Button btnJob, Button btnCancel, Label lblStatus)
+    {
+      Cursor = Cursors.WaitCursor;
+      btnJob.Enabled = false;
+      btnCancel.Enabled = true;
+      lblStatus.Text = "";
+      CancelFlg = false;
+    }
+
+    // ジョブ開始前の処理が失敗した場合(ret が 0 以外)、ボタンを戻してエラーを表示し true を返します
+    private bool StartFailed(int ret, Button btnJob, Button btnCancel, string msg)
+    {
+      if (ret == awConst.AWPDF_SUCCESS) return false;
+      Cursor = Cursors.Default;
+      btnJob.Enabled = true;
+      btnCancel.Enabled = false;
+      MessageBox.Show(msg + ret);
+      return true;
+    }
+
+    // 変換ステータスごとの表示(変換待ちの件数とエラーは WaitJob で扱います)
+    private static readonly string[] StatusText = { "初期化済み", "送信待ち", "送信中. . .", "変換待ち", "変換中. . .",
+      "変換完了", "受信中. . .", "完了", null, "キャンセル中．．．", "キャンセル済" };
+
+    // ジョブの完了を待ち、結果を表示します。ret はジョブ開始関数の戻り値です
+    private void WaitJob(int ret, Button btnJob, Button btnCancel, Label lblStatus, string doneMsg)
+    {
+      int status = awConst.AWPDF_UNINITIALIZED, queue = -1, errCode = 0;
+      string errMsg = "", msg = "";
+      if (ret == awConst.AWPDF_SUCCESS)
+      {
+        // ステータス「完了」「エラー」「キャンセル済み」の場合、変換完了とする
+        while (status != awConst.AWPDF_COMPLETE && status != awConst.AWPDF_ABEND && status != awConst.AWPDF_CANCEL_COMPLETE)
+        {
+          ret = awPDF.awPDF_CheckStatus(SID, ref status, ref queue, ref errCode, ref errMsg);
+          if (ret == 8037) break;     // キャンセル済
+          if (ret != awConst.AWPDF_SUCCESS)
+          {
+            msg = "ErrCode : " + ret + "\r\n";
+            break;
+          }
+          if (status == awConst.AWPDF_ABEND)
+            msg = "ErrCode : " + errCode + "\r\n" + errMsg;
+          else if (status == awConst.AWPDF_QUEUE && queue > 0)
+            lblStatus.Text = "変換待ち（" + queue + "件）";
+          else if (status >= 0 && status < StatusText.Length)
+            lblStatus.Text = StatusText[status];
+          // キャンセルボタンのクリックはここで処理されます
+          Application.DoEvents();
+        }
+      }
+      else
+        msg = "ErrCode : " + ret + "\r\n";
+      Cursor = Cursors.Default;
+      // キャンセルボタンから呼ばれた場合は処理を終了します
+      if (CancelFlg) return;
+      // 8037(キャンセル済)の場合はメッセージを出さず、実行ボタンも使用不可のままにします
+      if (ret != 8037)
+      {
+        if (msg != "")
+          MessageBox.Show("エラーが発生しました。\r\n\r\n" + msg);
+        else if (status != awConst.AWPDF_CANCEL_COMPLETE)
+          MessageBox.Show(doneMsg);
+      }
+      btnJob.Enabled = ret != 8037;
+      btnCancel.Enabled = false;
+      lblStatus.Text = "";
+    }
+
+    // 変換サーバー設定を取得する
+    private void btnGetServerSetting_Click(object sender, System.EventArgs e)
+    {
+      SaveFileDlg.Filter = "変換設定ファイル (*.pcf)|*.pcf";
+      SaveFileDlg.DefaultExt = "pcf";
+      SaveFileDlg.ShowDialog();
+      if (SaveFileDlg.FileName == "") return;
+      Cursor = Cursors.WaitCursor;
+      string fileName = SaveFileDlg.FileName;
+      int ret = awPDF.awPDF_GetServerSetting(SID, fileName);
+      Cursor = Cursors.Default;
+      if (ret != awConst.AWPDF_SUCCESS)
+        MessageBox.Show("エラーが発生しました。\r\n\r\nErrCode : " + ret);
+      else
+        MessageBox.Show("\"" + fileName + "\"に保存されました。");
+    }
+
+    // キャンセルボタン押下(btnCancel1～5 共通)
+    private void btnCancel1_Click(object sender, System.EventArgs e)
+    {
+      Label lblStatus = sender == btnCancel1 ? lblStatus1 : sender == btnCancel2 ? lblStatus2
+        : sender == btnCancel3 ? lblStatus3 : sender == btnCancel4 ? lblStatus4 : lblStatus5;
+      int status = 0, queue = -1, errCode = 0;
+      string errMsg = "";
+      Cursor = Cursors.WaitCursor;
+      ((Button)sender).Enabled = false;
+      // 実行中のジョブの待機ループにメッセージを出さずに終了させます
+      CancelFlg = true;
+      int ret = awPDF.awPDF_ConvertCancel(SID, ref status);
+      if (ret == awConst.AWPDF_SUCCESS)
+      {
+        lblStatus.Text = "キャンセル中．．．";
+        // ステータスが「キャンセル済」になるまで待ちます
+        awPDF.awPDF_CheckStatus(SID, ref status, ref queue, ref errCode, ref errMsg);
+        while (status != awConst.AWPDF_CANCEL_COMPLETE)
+        {
+          awPDF.awPDF_CheckStatus(SID, ref status, ref queue, ref errCode, ref errMsg);
+          Application.DoEvents();
+        }
+      }
+      Cursor = Cursors.Default;
+      if (ret != awConst.AWPDF_SUCCESS)
+        MessageBox.Show("エラーが発生しました。\r\n\r\nErrCode : " + ret + "\r\n");
+      else
+      {
+        lblStatus.Text = "";
+        MessageBox.Show("キャンセルが完了しました。");
+      }
+    }
     }
 }
