@@ -133,6 +133,19 @@ namespace C_Sample
         private System.Windows.Forms.CheckBox cbOverWrite5;
         private System.ComponentModel.Container components;
 
+        /// <summary>
+        /// Public, as in the other parts, so that code outside the form can read or set them.
+        /// </summary>
+        public int SID;          // セッションID
+        public bool CancelFlg;   // キャンセルフラグ
+
+        // Start of every error message that ends with a bare error code.
+        private const string ErrCodeMessage = "エラーが発生しました。\r\n\r\nErrCode : ";
+
+        // Status label text for each job state, indexed by its awConst value. ABEND (8) has none:
+        // it is reported as an error and leaves the label as it was.
+        private static readonly string[] StatusTexts = { "初期化済み", "送信待ち", "送信中. . .", "変換待ち", "変換中. . .", "変換完了", "受信中. . .", "完了", null, "キャンセル中．．．", "キャンセル済" };
+
         public Form1()
         {
             InitializeComponent();
@@ -1566,6 +1579,323 @@ namespace C_Sample
         private void GetServerLibraryInfo(int flg)
         {
             GetServerLibraryInfo(flg, 0);
+        }
+
+        /// <summary>
+        /// Fills the server and library labels with the same entries as the other parts. The
+        /// server queries need a session, so they run only when flg is 1; otherwise the server
+        /// label is left empty. A failed query writes its error code into its own entry and the
+        /// remaining queries still run. Entries are separated by one blank line.
+        /// </summary>
+        private void GetServerLibraryInfo(int flg, int sessionId)
+        {
+            string host = null, serverVersion = null, driverVersion = null, cadVersion = null, libraryVersion = null;
+            int portNo = 0, maxFileSize = 0, serverInterfaceVersion = 0, cadColorMode = 0, libraryInterfaceVersion = 0;
+
+            // C# evaluates arguments left to right, so each value is read after its query set it.
+            lblServerInfo.Text = flg != 1 ? "" : string.Join("\r\n\r\n",
+                InfoEntry("ホスト名", awPDF.awPDF_GetHost(sessionId, ref host), host),
+                InfoEntry("ポート番号", awPDF.awPDF_GetPortNo(sessionId, ref portNo), portNo),
+                InfoEntry("最大ファイルサイズ", awPDF.awPDF_GetMaxFileSize(sessionId, ref maxFileSize), maxFileSize),
+                InfoEntry("サーバーバージョン", awPDF.awPDF_GetServerVersion(sessionId, ref serverVersion), serverVersion),
+                InfoEntry("サーバーインターフェースバージョン", awPDF.awPDF_GetServerInterfaceVersion(sessionId, ref serverInterfaceVersion), serverInterfaceVersion),
+                InfoEntry("ドライババージョン", awPDF.awPDF_GetServerDriverVersion(sessionId, ref driverVersion), driverVersion),
+                InfoEntry("CADバージョン", awPDF.awPDF_GetServerCADVersion(sessionId, ref cadVersion), cadVersion),
+                InfoEntry("CADデフォルトカラーモード", awPDF.awPDF_GetServerCADDefaultColorMode(sessionId, ref cadColorMode), cadColorMode));
+            lblLibraryInfo.Text = string.Join("\r\n\r\n",
+                InfoEntry("ライブラリバージョン", awPDF.awPDF_GetLibraryVersion(ref libraryVersion), libraryVersion),
+                InfoEntry("ライブラリインターフェースバージョン", awPDF.awPDF_GetLibraryInterfaceVersion(ref libraryInterfaceVersion), libraryInterfaceVersion));
+        }
+
+        // One information entry: "caption：value", or the failure text with the code when ret is not 0.
+        private static string InfoEntry(string caption, int ret, object value)
+        {
+            return caption + "：" + (ret == awConst.AWPDF_SUCCESS ? Convert.ToString(value) : "取得に失敗しました。 ErrCode：" + ret);
+        }
+
+        // Host and port are locked while connected, and the job buttons and the server-settings
+        // button follow the connection. The status labels are cleared; cancel buttons are not touched.
+        private void SetConnectionControls(bool connected)
+        {
+            foreach (TextBox box in new[] { txtHost, txtPortNo })
+            {
+                box.Enabled = !connected;
+                box.BackColor = connected ? SystemColors.ButtonFace : SystemColors.Window;
+            }
+            btnConnect.Enabled = !connected;
+            btnDisconnect.Enabled = connected;
+            foreach (Button button in new[] { btnConvert, btnCombine, btnRotate, btnDelete, btnRemoveSecurity, btnGetServerSetting })
+            {
+                button.Enabled = connected;
+            }
+            lblStatus1.Text = lblStatus2.Text = lblStatus3.Text = lblStatus4.Text = lblStatus5.Text = "";
+        }
+
+        // Loads the settings file when its box is ticked, otherwise clears the settings, so the
+        // settings in effect always follow the checkbox. Returns the library's result.
+        private int ApplyConfigFile(CheckBox useConfig, TextBox configFile, TextBox ownerPassword, TextBox userPassword)
+        {
+            return useConfig.Checked
+                ? awPDF.awPDF_LoadConfigFile(SID, configFile.Text, ownerPassword.Text, userPassword.Text)
+                : awPDF.awPDF_ClearConfigFile(SID);
+        }
+
+        // Every job starts so: the job button is disabled for the whole run, so a click handled
+        // during DoEvents cannot start a second job on SID, and its cancel button becomes usable.
+        private void BeginJob(Button job, Button cancel, Label status)
+        {
+            Cursor = Cursors.WaitCursor;
+            job.Enabled = false;
+            cancel.Enabled = true;
+            status.Text = "";
+            CancelFlg = false;
+        }
+
+        // A step before the job start failed, so nothing runs: cursor and buttons are restored,
+        // then messageStart followed by the code is shown. Returns false when ret is success.
+        private bool JobStepFailed(int ret, string messageStart, Button job, Button cancel)
+        {
+            if (ret == awConst.AWPDF_SUCCESS)
+            {
+                return false;
+            }
+            Cursor = Cursors.Default;
+            job.Enabled = true;
+            cancel.Enabled = false;
+            MessageBox.Show(messageStart + ret);
+            return true;
+        }
+
+        /// <summary>
+        /// Follows a job whose start returned ret, shared by the five job buttons. A started job is
+        /// polled with awPDF_CheckStatus, each state shown in status, until it completes, fails or
+        /// is cancelled. DoEvents lets btnCancel1_Click run inside the loop; when it has, CancelFlg
+        /// is set and this returns leaving buttons and label as they are. A result of 8037 (from
+        /// the start or a status check) leaves both buttons disabled with no message. Otherwise
+        /// the error or completion message is shown before the job button is enabled again.
+        /// </summary>
+        private void WaitForJob(int ret, Button job, Button cancel, Label status, string doneMessage)
+        {
+            int jobStatus = awConst.AWPDF_UNINITIALIZED, queue = -1, errCode = 0;
+            string errMsg = "", error = "";
+
+            while (ret == awConst.AWPDF_SUCCESS && jobStatus != awConst.AWPDF_COMPLETE
+                && jobStatus != awConst.AWPDF_ABEND && jobStatus != awConst.AWPDF_CANCEL_COMPLETE)
+            {
+                ret = awPDF.awPDF_CheckStatus(SID, ref jobStatus, ref queue, ref errCode, ref errMsg);
+                if (ret != awConst.AWPDF_SUCCESS)
+                {
+                    break;
+                }
+                if (jobStatus == awConst.AWPDF_ABEND)
+                {
+                    error = "ErrCode : " + errCode + "\r\n" + errMsg;
+                }
+                else if (jobStatus == awConst.AWPDF_QUEUE && queue > 0)
+                {
+                    status.Text = "変換待ち（" + queue + "件）";
+                }
+                else if (jobStatus >= 0 && jobStatus < StatusTexts.Length)
+                {
+                    status.Text = StatusTexts[jobStatus];
+                }
+                Application.DoEvents();
+            }
+            if (ret != awConst.AWPDF_SUCCESS)
+            {
+                error = "ErrCode : " + ret + "\r\n";
+            }
+
+            Cursor = Cursors.Default;
+            if (CancelFlg)
+            {
+                return;
+            }
+            if (ret != 8037)
+            {
+                if (error != "")
+                {
+                    MessageBox.Show("エラーが発生しました。\r\n\r\n" + error);
+                }
+                else if (jobStatus != awConst.AWPDF_CANCEL_COMPLETE)
+                {
+                    MessageBox.Show(doneMessage);
+                }
+            }
+            job.Enabled = ret != 8037;
+            cancel.Enabled = false;
+            status.Text = "";
+        }
+
+        private void Form1_Load(object sender, EventArgs e)
+        {
+            lblStatus1.Text = lblStatus2.Text = lblStatus3.Text = lblStatus4.Text = lblStatus5.Text = "";
+
+            // On failure only the code is shown (after a single line break, as in the other parts)
+            // and the form still opens.
+            int ret = awPDF.awPDF_InitializeLibrary();
+            if (ret != awConst.AWPDF_SUCCESS)
+            {
+                MessageBox.Show("エラーが発生しました。\r\nErrCode : " + ret);
+            }
+            else
+            {
+                GetServerLibraryInfo(0);
+            }
+        }
+
+        private void Form1_FormClosed(object sender, FormClosedEventArgs e)
+        {
+            int ret = awPDF.awPDF_DisposeLibrary();
+            if (ret != awConst.AWPDF_SUCCESS)
+            {
+                MessageBox.Show(ErrCodeMessage + ret);
+            }
+        }
+
+        private void btnConnect_Click(object sender, EventArgs e)
+        {
+            SID = -1;
+            // An empty port box passes 0; text that is not a number throws before any connect attempt.
+            int ret = awPDF.awPDF_ConnectServer(txtHost.Text, txtPortNo.Text == "" ? 0 : int.Parse(txtPortNo.Text), ref SID);
+            if (ret != awConst.AWPDF_SUCCESS)
+            {
+                MessageBox.Show(ErrCodeMessage + ret);
+                return;
+            }
+            SetConnectionControls(true);
+            GetServerLibraryInfo(1, SID);
+        }
+
+        // On failure the form stays connected and SID is kept, so disconnecting can be tried again.
+        private void btnDisconnect_Click(object sender, EventArgs e)
+        {
+            int ret = awPDF.awPDF_DisconnectServer(SID);
+            if (ret != awConst.AWPDF_SUCCESS)
+            {
+                MessageBox.Show(ErrCodeMessage + ret);
+                return;
+            }
+            SetConnectionControls(false);
+            GetServerLibraryInfo(0);
+        }
+
+        private void btnConvert_Click(object sender, EventArgs e)
+        {
+            BeginJob(btnConvert, btnCancel1, lblStatus1);
+            if (JobStepFailed(ApplyConfigFile(cbConfigFile1, txtConfigFile1, txtOwnerPassword1, txtUserPassword1), ErrCodeMessage, btnConvert, btnCancel1))
+            {
+                return;
+            }
+            WaitForJob(awPDF.awPDF_ConvertToPDF(SID, txtTargetFile1.Text, txtSaveFile1.Text, cbOverWrite1.Checked),
+                btnConvert, btnCancel1, lblStatus1, "PDF変換が完了しました。");
+        }
+
+        private void btnCombine_Click(object sender, EventArgs e)
+        {
+            BeginJob(btnCombine, btnCancel2, lblStatus2);
+            if (JobStepFailed(ApplyConfigFile(cbConfigFile2, txtConfigFile2, txtOwnerPassword2, txtUserPassword2), ErrCodeMessage, btnCombine, btnCancel2))
+            {
+                return;
+            }
+            // The list on SID is cleared, then the non-empty rows are added in order until one fails.
+            int ret = awPDF.awPDF_CombineClearFiles(SID);
+            foreach (TextBox target in new[] { txtTargetFile2_1, txtTargetFile2_2, txtTargetFile2_3 })
+            {
+                if (ret == awConst.AWPDF_SUCCESS && target.Text != "")
+                {
+                    ret = awPDF.awPDF_CombineAddFile(SID, target.Text);
+                }
+            }
+            // The other parts show these codes right after the sentence, without "ErrCode : ".
+            if (JobStepFailed(ret, "エラーが発生しました。", btnCombine, btnCancel2))
+            {
+                return;
+            }
+            WaitForJob(awPDF.awPDF_CombineExecute(SID, txtSaveFile2.Text, cbOverWrite2.Checked),
+                btnCombine, btnCancel2, lblStatus2, "ファイル結合が完了しました。");
+        }
+
+        private void btnRotate_Click(object sender, EventArgs e)
+        {
+            BeginJob(btnRotate, btnCancel3, lblStatus3);
+            // Angles are clockwise, so a left turn is 270. With no option checked the angle is 0.
+            int angle = rbRotateAngle1.Checked ? 270 : rbRotateAngle2.Checked ? 180 : rbRotateAngle3.Checked ? 90 : 0;
+            WaitForJob(awPDF.awPDF_RotatePages(SID, txtTargetFile3.Text, txtSaveFile3.Text, cbOverWrite3.Checked, txtPageRange3.Text, angle, txtRotatePassword.Text, cbRemoveSecurity3.Checked),
+                btnRotate, btnCancel3, lblStatus3, "ページ回転が完了しました。");
+        }
+
+        private void btnDelete_Click(object sender, EventArgs e)
+        {
+            BeginJob(btnDelete, btnCancel4, lblStatus4);
+            WaitForJob(awPDF.awPDF_DeletePages(SID, txtTargetFile4.Text, txtSaveFile4.Text, cbOverWrite4.Checked, txtPageRange4.Text, txtDeletePassword.Text, cbRemoveSecurity4.Checked),
+                btnDelete, btnCancel4, lblStatus4, "ページ削除が完了しました。");
+        }
+
+        private void btnRemoveSecurity_Click(object sender, EventArgs e)
+        {
+            BeginJob(btnRemoveSecurity, btnCancel5, lblStatus5);
+            WaitForJob(awPDF.awPDF_RemoveSecurity(SID, txtTargetFile5.Text, txtSaveFile5.Text, cbOverWrite5.Checked, txtSecurityPassword.Text),
+                btnRemoveSecurity, btnCancel5, lblStatus5, "セキュリティ解除が完了しました。");
+        }
+
+        // Saves the server's conversion settings to a .pcf file chosen in SaveFileDlg.
+        private void btnGetServerSetting_Click(object sender, EventArgs e)
+        {
+            SaveFileDlg.Filter = "変換設定ファイル (*.pcf)|*.pcf";
+            SaveFileDlg.DefaultExt = "pcf";
+            if (SaveFileDlg.ShowDialog() != DialogResult.OK)
+            {
+                return;
+            }
+
+            // The form waits here until the call returns.
+            Cursor = Cursors.WaitCursor;
+            int ret = awPDF.awPDF_GetServerSetting(SID, SaveFileDlg.FileName);
+            Cursor = Cursors.Default;
+            MessageBox.Show(ret != awConst.AWPDF_SUCCESS ? ErrCodeMessage + ret : "\"" + SaveFileDlg.FileName + "\"に保存されました。");
+        }
+
+        /// <summary>
+        /// Shared by the five cancel buttons; the sender's Name picks the status label. It cancels
+        /// whatever job runs on SID and polls until the state is CANCEL_COMPLETE. It runs inside
+        /// the job's DoEvents, so the job's loop resumes only after it returns, then sees CancelFlg
+        /// and stops without a message; the job button is left disabled.
+        /// </summary>
+        private void btnCancel1_Click(object sender, EventArgs e)
+        {
+            string name = ((Control)sender).Name;
+            Label status = name == "btnCancel1" ? lblStatus1 : name == "btnCancel2" ? lblStatus2
+                : name == "btnCancel3" ? lblStatus3 : name == "btnCancel4" ? lblStatus4 : lblStatus5;
+            int jobStatus = 0, queue = -1, errCode = 0;
+            string errMsg = "";
+
+            Cursor = Cursors.WaitCursor;
+            ((Control)sender).Enabled = false;
+            CancelFlg = true;
+            int ret = awPDF.awPDF_ConvertCancel(SID, ref jobStatus);
+            if (ret == awConst.AWPDF_SUCCESS)
+            {
+                status.Text = "キャンセル中．．．";
+                // Only the state ends this wait; the result codes of these checks are not used.
+                awPDF.awPDF_CheckStatus(SID, ref jobStatus, ref queue, ref errCode, ref errMsg);
+                while (jobStatus != awConst.AWPDF_CANCEL_COMPLETE)
+                {
+                    awPDF.awPDF_CheckStatus(SID, ref jobStatus, ref queue, ref errCode, ref errMsg);
+                    Application.DoEvents();
+                }
+            }
+            Cursor = Cursors.Default;
+
+            if (ret != awConst.AWPDF_SUCCESS)
+            {
+                MessageBox.Show(ErrCodeMessage + ret + "\r\n");
+            }
+            else
+            {
+                status.Text = "";
+                MessageBox.Show("キャンセルが完了しました。");
+            }
         }
 
         // Enables or disables the settings-file inputs together with their passwords.
