@@ -134,6 +134,20 @@ Public MustInherit Class PartTests
     End Sub
 
     <Fact>
+    Public Sub AJobThatCannotStartShowsTheCodeAndCanBeTriedAgain()
+        Connect()
+        D.Click("cbConfigFile1")
+        D.SetText("txtConfigFile1", D.PathOf("missing.pcf"))
+        AssertError(D.ClickForMessage("btnConvert"))
+        Assert.True(D.Item(Of Control)("btnConvert").Enabled)
+        Assert.False(D.Item(Of Control)("btnCancel1").Enabled)
+        D.SetText("txtTargetFile2_2", D.PathOf("missing.pdf"))
+        Assert.Matches("^エラーが発生しました。8\d{3}$", D.ClickForMessage("btnCombine"))
+        Assert.True(D.Item(Of Control)("btnCombine").Enabled)
+        Assert.False(D.Item(Of Control)("btnCancel2").Enabled)
+    End Sub
+
+    <Fact>
     Public Sub CombineJoinsTheRowsInOrderSkippingEmptyOnes()
         Connect()
         D.SetText("txtTargetFile2_1", D.MakePdf("one.pdf", 2))
