@@ -97,7 +97,8 @@ typedef struct {
 } Job;
 
 static int initialized;
-static Settings server = { 104857600, 0, 0 };
+#define DEFAULT_SETTINGS { 104857600, 0, 0 }   /* when there is no server.pcf */
+static Settings server = DEFAULT_SETTINGS;
 static Session sessions[MAX_SESSIONS];
 
 /* ---------- small helpers ---------- */
@@ -227,7 +228,7 @@ static int read_pcf(const char *path, Settings *st)
 static int load_server_settings(void)
 {
     Dl_info info;
-    Settings st = { 104857600, 0, 0 };
+    Settings st = DEFAULT_SETTINGS;
     int r = AW_OK;
     if (dladdr((void *)load_server_settings, &info) && info.dli_fname) {
         char *lib = strdup(info.dli_fname), *pcf = join(dirname(lib), "server.pcf");
@@ -557,13 +558,19 @@ static void poll_job(Session *s)
     if (r == s->pid || (r < 0 && errno == ECHILD)) finish_job(s, st);
 }
 
+/* End the running job's process group; the job is then being cancelled. */
+static void kill_job(Session *s)
+{
+    killpg(s->pid, SIGKILL);
+    s->state = ST_CANCEL_REQUEST;
+}
+
 /* Kill a running job and wait for it (Disconnect, Dispose). */
 static void stop_job(Session *s)
 {
     int st;
     if (s->state != ST_PROCESSING && s->state != ST_CANCEL_REQUEST) return;
-    killpg(s->pid, SIGKILL);
-    s->state = ST_CANCEL_REQUEST;
+    kill_job(s);
     while (waitpid(s->pid, &st, 0) < 0 && errno == EINTR) ;
     finish_job(s, st);
 }
@@ -816,8 +823,7 @@ EXPORT int awPDF_ConvertCancel(int sid, int *status)
     if (!status) return AW_ERR_BAD_ARGUMENT;
     poll_job(s);
     if (s->state != ST_PROCESSING && s->state != ST_CANCEL_REQUEST) return AW_ERR_NO_JOB;
-    killpg(s->pid, SIGKILL);
-    s->state = ST_CANCEL_REQUEST;
+    kill_job(s);
     *status = ST_CANCEL_REQUEST;
     return AW_OK;
 }
@@ -878,12 +884,14 @@ EXPORT int awPDF_GetServerInterfaceVersion(int sid, int *v)
 EXPORT int awPDF_GetServerCADDefaultColorMode(int sid, int *mode)
 { return get_int(sid, mode, server.color_mode); }
 
-EXPORT int awPDF_GetLibraryVersion(char **v)
+static int library_version(void *v, int wide)
 {
     if (!v) return AW_ERR_BAD_ARGUMENT;
-    put_str(v, LIBRARY_VERSION, 0);
+    put_str(v, LIBRARY_VERSION, wide);
     return AW_OK;
 }
+
+EXPORT int awPDF_GetLibraryVersion(char **v) { return library_version(v, 0); }
 
 EXPORT int awPDF_GetLibraryInterfaceVersion(int *v)
 {
@@ -919,9 +927,4 @@ EXPORT int awPDF_GetHostW(int sid, void *host) { return get_info(sid, host, 0, 1
 EXPORT int awPDF_GetServerVersionW(int sid, void *v) { return get_info(sid, v, 1, 1); }
 EXPORT int awPDF_GetServerDriverVersionW(int sid, void *v) { return get_info(sid, v, 2, 1); }
 EXPORT int awPDF_GetServerCADVersionW(int sid, void *v) { return get_info(sid, v, 3, 1); }
-EXPORT int awPDF_GetLibraryVersionW(void *v)
-{
-    if (!v) return AW_ERR_BAD_ARGUMENT;
-    put_str(v, LIBRARY_VERSION, 1);
-    return AW_OK;
-}
+EXPORT int awPDF_GetLibraryVersionW(void *v) { return library_version(v, 1); }
