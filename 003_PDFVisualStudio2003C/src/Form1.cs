@@ -1616,7 +1616,7 @@ namespace PDFVisualStudio2003C
     {
       // ステータス表示用ラベルを初期化します
       foreach (Label lbl in new Label[] { lblStatus1, lblStatus2, lblStatus3, lblStatus4, lblStatus5 }) lbl.Text = "";
-      // AccelerPDF Server Easy Editionライブラリを初期化します
+      // ライブラリを初期化します
       int ret = awPDF.awPDF_InitializeLibrary();
       if (ret != awConst.AWPDF_SUCCESS)
         MessageBox.Show("エラーが発生しました。\r\nErrCode : " + ret);
@@ -1627,7 +1627,7 @@ namespace PDFVisualStudio2003C
     // フォームのクローズ時
     private void Form1_Closed(object sender, System.EventArgs e)
     {
-      // AccelerPDF Server Easy Editionライブラリを解放します
+      // ライブラリを解放します
       int ret = awPDF.awPDF_DisposeLibrary();
       if (ret != awConst.AWPDF_SUCCESS)
         MessageBox.Show("エラーが発生しました。\r\n\r\nErrCode : " + ret);
