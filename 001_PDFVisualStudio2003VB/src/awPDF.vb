@@ -9,14 +9,14 @@ Module awPDF
     ''' SessionID receives the handle that the other calls take as their first argument. The form
     ''' keeps it in SID.
     ''' </summary>
-    Public Declare Function awPDF_ConnectServer Lib "awPDF.dll" (ByVal Host As String, ByVal PortNo As Integer, ByRef SessionID As Integer) As Integer
+    Public Declare Function awPDF_ConnectServer Lib "awPDF.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal Host As String, ByVal PortNo As Integer, ByRef SessionID As Integer) As Integer
 
     ''' <summary>
     ''' Declare without Ansi or Unicode marshals String arguments as ANSI. An Optional argument left
     ''' as Nothing is passed as a null string pointer.
     ''' </summary>
     Public Declare Function awPDF_LoadConfigFile Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByVal ConfigFileName As String, Optional ByVal OwnerPassword As String = Nothing, Optional ByVal UserPassword As String = Nothing) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByVal ConfigFileName As String, <MarshalAs(UnmanagedType.LPStr)> Optional ByVal OwnerPassword As String = Nothing, <MarshalAs(UnmanagedType.LPStr)> Optional ByVal UserPassword As String = Nothing) As Integer
 
     Public Declare Function awPDF_ClearConfigFile Lib "awPDF.dll" (ByVal SessionID As Integer) As Integer
 
@@ -24,26 +24,26 @@ Module awPDF
     ''' OverWrite is a Boolean, which marshals as a 4-byte Win32 BOOL by default.
     ''' </summary>
     Public Declare Function awPDF_ConvertToPDF Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByVal FileName As String, ByVal SaveFileName As String, ByVal OverWrite As Boolean) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByVal FileName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal SaveFileName As String, ByVal OverWrite As Boolean) As Integer
 
     Public Declare Function awPDF_CombineExecute Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByVal SaveFileName As String, ByVal OverWrite As Boolean) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByVal SaveFileName As String, ByVal OverWrite As Boolean) As Integer
 
     Public Declare Function awPDF_CombineAddFile Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByVal FileName As String) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByVal FileName As String) As Integer
 
     Public Declare Function awPDF_CombineClearFiles Lib "awPDF.dll" (ByVal SessionID As Integer) As Integer
 
     Public Declare Function awPDF_RotatePages Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByVal FileName As String, ByVal SaveFileName As String, ByVal OverWrite As Boolean, ByVal PageRange As String, _
-        ByVal RotateAngle As Integer, ByVal Password As String, ByVal RemoveSecurity As Boolean) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByVal FileName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal SaveFileName As String, ByVal OverWrite As Boolean, <MarshalAs(UnmanagedType.LPStr)> ByVal PageRange As String, _
+        ByVal RotateAngle As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal Password As String, ByVal RemoveSecurity As Boolean) As Integer
 
     Public Declare Function awPDF_DeletePages Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByVal FileName As String, ByVal SaveFileName As String, ByVal OverWrite As Boolean, ByVal PageRange As String, _
-        ByVal Password As String, ByVal RemoveSecurity As Boolean) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByVal FileName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal SaveFileName As String, ByVal OverWrite As Boolean, <MarshalAs(UnmanagedType.LPStr)> ByVal PageRange As String, _
+        <MarshalAs(UnmanagedType.LPStr)> ByVal Password As String, ByVal RemoveSecurity As Boolean) As Integer
 
     Public Declare Function awPDF_RemoveSecurity Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByVal FileName As String, ByVal SaveFileName As String, ByVal OverWrite As Boolean, ByVal Password As String) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByVal FileName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal SaveFileName As String, ByVal OverWrite As Boolean, <MarshalAs(UnmanagedType.LPStr)> ByVal Password As String) As Integer
 
     ''' <summary>
     ''' All four outputs are ByRef and are read after each call. The form treats a return of 8037 as
@@ -59,7 +59,7 @@ Module awPDF
         ByRef Status As Integer) As Integer
 
     Public Declare Function awPDF_GetServerSetting Lib "awPDF.dll" (ByVal SessionID As Integer, _
-        ByVal SaveFileName As String) As Integer
+        <MarshalAs(UnmanagedType.LPStr)> ByVal SaveFileName As String) As Integer
 
     ''' <summary>
     ''' A ByRef String lets the DLL hand a string back to the caller.

@@ -3,7 +3,9 @@
  * so that the sample programs can run without either. The "server" is this machine: each job
  * runs in a child process that calls qpdf and LibreOffice (soffice) and then ends.
  *
- * Strings: every input string is UTF-8 (NULL means empty); a \ in a path is read as /.
+ * Strings: every input string of the ANSI forms is UTF-8 (NULL means empty); a \ in a path is read
+ * as /. The W forms take 0-terminated UTF-16LE input strings (NULL for a missing optional one),
+ * convert them to UTF-8 and call their ANSI twins.
  * Output strings of the ANSI forms are char**: the old string is free()d and a malloc'd UTF-8
  * string is set. The W forms set a BSTR the way Mono lays one out (malloc'd block: 4-byte byte
  * length, UTF-16LE text, 2-byte 0; the pointer points to the text).
@@ -167,6 +169,33 @@ static size_t utf8_to_utf16(const unsigned char *s, uint16_t *w)
         w[k++] = c;
     }
     return k;
+}
+
+/* A W form's 0-terminated UTF-16LE input as a malloc'd UTF-8 string; NULL stays NULL. */
+static char *utf16_to_utf8(const uint16_t *w)
+{
+    size_t n = 0, k = 0;
+    if (!w) return NULL;
+    while (w[n]) n++;
+    unsigned char *s = malloc(3 * n + 1);
+    for (size_t i = 0; i < n; i++) {
+        unsigned c = w[i];
+        if (c >= 0xD800 && c < 0xDC00 && w[i + 1] >= 0xDC00 && w[i + 1] < 0xE000)
+            c = 0x10000 + ((c - 0xD800) << 10) + (w[++i] - 0xDC00);
+        if (c < 0x80) { s[k++] = c; continue; }
+        int extra = c < 0x800 ? 1 : c < 0x10000 ? 2 : 3;
+        s[k++] = "\0\xC0\xE0\xF0"[extra] | c >> (6 * extra);
+        while (extra--) s[k++] = 0x80 | (c >> (6 * extra) & 0x3F);
+    }
+    s[k] = 0;
+    return (char *)s;
+}
+
+/* Frees a W form's n converted inputs and gives back r, its ANSI twin's result. */
+static int free_inputs(int r, char **a, int n)
+{
+    while (n--) free(a[n]);
+    return r;
 }
 
 /* Hand a string back: char** (ANSI forms) or BSTR* (W forms). */
@@ -900,27 +929,56 @@ EXPORT int awPDF_GetLibraryInterfaceVersion(int *v)
     return AW_OK;
 }
 
-/* ---------- W forms: the same, with BSTR outputs ---------- */
+/* ---------- W forms: the same, with UTF-16LE inputs and BSTR outputs ---------- */
 
-EXPORT int awPDF_ConnectServerW(const char *host, int port, int *sid)
-{ return awPDF_ConnectServer(host, port, sid); }
-EXPORT int awPDF_LoadConfigFileW(int sid, const char *file, const char *owner, const char *user)
-{ return awPDF_LoadConfigFile(sid, file, owner, user); }
-EXPORT int awPDF_ConvertToPDFW(int sid, const char *file, const char *save, int overwrite)
-{ return awPDF_ConvertToPDF(sid, file, save, overwrite); }
-EXPORT int awPDF_CombineAddFileW(int sid, const char *file) { return awPDF_CombineAddFile(sid, file); }
-EXPORT int awPDF_CombineExecuteW(int sid, const char *save, int overwrite)
-{ return awPDF_CombineExecute(sid, save, overwrite); }
-EXPORT int awPDF_RotatePagesW(int sid, const char *file, const char *save, int overwrite,
-                              const char *range, int angle, const char *password, int remove_security)
-{ return awPDF_RotatePages(sid, file, save, overwrite, range, angle, password, remove_security); }
-EXPORT int awPDF_DeletePagesW(int sid, const char *file, const char *save, int overwrite,
-                              const char *range, const char *password, int remove_security)
-{ return awPDF_DeletePages(sid, file, save, overwrite, range, password, remove_security); }
-EXPORT int awPDF_RemoveSecurityW(int sid, const char *file, const char *save, int overwrite,
-                                 const char *password)
-{ return awPDF_RemoveSecurity(sid, file, save, overwrite, password); }
-EXPORT int awPDF_GetServerSettingW(int sid, const char *save) { return awPDF_GetServerSetting(sid, save); }
+EXPORT int awPDF_ConnectServerW(const uint16_t *host, int port, int *sid)
+{
+    char *a[1] = { utf16_to_utf8(host) };
+    return free_inputs(awPDF_ConnectServer(a[0], port, sid), a, 1);
+}
+EXPORT int awPDF_LoadConfigFileW(int sid, const uint16_t *file, const uint16_t *owner, const uint16_t *user)
+{
+    char *a[3] = { utf16_to_utf8(file), utf16_to_utf8(owner), utf16_to_utf8(user) };
+    return free_inputs(awPDF_LoadConfigFile(sid, a[0], a[1], a[2]), a, 3);
+}
+EXPORT int awPDF_ConvertToPDFW(int sid, const uint16_t *file, const uint16_t *save, int overwrite)
+{
+    char *a[2] = { utf16_to_utf8(file), utf16_to_utf8(save) };
+    return free_inputs(awPDF_ConvertToPDF(sid, a[0], a[1], overwrite), a, 2);
+}
+EXPORT int awPDF_CombineAddFileW(int sid, const uint16_t *file)
+{
+    char *a[1] = { utf16_to_utf8(file) };
+    return free_inputs(awPDF_CombineAddFile(sid, a[0]), a, 1);
+}
+EXPORT int awPDF_CombineExecuteW(int sid, const uint16_t *save, int overwrite)
+{
+    char *a[1] = { utf16_to_utf8(save) };
+    return free_inputs(awPDF_CombineExecute(sid, a[0], overwrite), a, 1);
+}
+EXPORT int awPDF_RotatePagesW(int sid, const uint16_t *file, const uint16_t *save, int overwrite,
+                              const uint16_t *range, int angle, const uint16_t *password, int remove_security)
+{
+    char *a[4] = { utf16_to_utf8(file), utf16_to_utf8(save), utf16_to_utf8(range), utf16_to_utf8(password) };
+    return free_inputs(awPDF_RotatePages(sid, a[0], a[1], overwrite, a[2], angle, a[3], remove_security), a, 4);
+}
+EXPORT int awPDF_DeletePagesW(int sid, const uint16_t *file, const uint16_t *save, int overwrite,
+                              const uint16_t *range, const uint16_t *password, int remove_security)
+{
+    char *a[4] = { utf16_to_utf8(file), utf16_to_utf8(save), utf16_to_utf8(range), utf16_to_utf8(password) };
+    return free_inputs(awPDF_DeletePages(sid, a[0], a[1], overwrite, a[2], a[3], remove_security), a, 4);
+}
+EXPORT int awPDF_RemoveSecurityW(int sid, const uint16_t *file, const uint16_t *save, int overwrite,
+                                 const uint16_t *password)
+{
+    char *a[3] = { utf16_to_utf8(file), utf16_to_utf8(save), utf16_to_utf8(password) };
+    return free_inputs(awPDF_RemoveSecurity(sid, a[0], a[1], overwrite, a[2]), a, 3);
+}
+EXPORT int awPDF_GetServerSettingW(int sid, const uint16_t *save)
+{
+    char *a[1] = { utf16_to_utf8(save) };
+    return free_inputs(awPDF_GetServerSetting(sid, a[0]), a, 1);
+}
 EXPORT int awPDF_CheckStatusW(int sid, int *status, int *queue, int *errcode, void *errmsg)
 { return check_status(sid, status, queue, errcode, errmsg, 1); }
 EXPORT int awPDF_GetHostW(int sid, void *host) { return get_info(sid, host, 0, 1); }
