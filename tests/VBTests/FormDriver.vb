@@ -7,7 +7,8 @@ Public Class FormDriver
     Implements IDisposable
 
     Public ReadOnly Form As Form
-    Public ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "vbtests" & Guid.NewGuid().ToString("N"))
+    ' Japanese characters in the folder name: the jobs must pass such paths to the library whole.
+    Public ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "vbtests" & Guid.NewGuid().ToString("N") & "日本語の作業フォルダ名")
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of String)
     Private WithEvents Waiter As New Timer With {.Interval = 20}
