@@ -71,11 +71,11 @@ Partial Public Class Form1
         Dim nPort As Integer        'ポート番号
         sName = txtHost.Text        ' 接続ホスト名(IPアドレス)
         If txtPortNo.Text = "" Then
-            ' An empty port box passes 0, the Integer value of Nothing. Non-numeric text makes
-            ' CInt throw InvalidCastException before any connect attempt.
+            ' An empty port box passes 0, the Integer value of Nothing. Text that is not a whole
+            ' number in Integer range passes 0 too, and the connect call answers it with an error.
             nPort = Nothing
         Else
-            nPort = CInt(txtPortNo.Text)    ' ポート番号
+            Integer.TryParse(txtPortNo.Text, nPort)    ' ポート番号
         End If
 
         'PDF変換エンジンへの接続
@@ -269,8 +269,10 @@ Partial Public Class Form1
                 "すべてのファイル (*.*)|*.*"
         End If
 
-        'ダイアログボックスを表示
-        OpenFile.ShowDialog()
+        'ダイアログボックスを表示(キャンセルの場合は処理を終了します)
+        If OpenFile.ShowDialog() <> DialogResult.OK Then
+            Exit Sub
+        End If
 
         Dim sResult As String
         sResult = OpenFile.FileName
@@ -403,8 +405,10 @@ Partial Public Class Form1
         ' DefaultExt adds .pdf when the typed name has no extension.
         SaveFile.DefaultExt = "pdf"
 
-        'ダイアログボックスを表示
-        SaveFile.ShowDialog()
+        'ダイアログボックスを表示(キャンセルの場合は処理を終了します)
+        If SaveFile.ShowDialog() <> DialogResult.OK Then
+            Exit Sub
+        End If
 
         Dim sResult As String
         sResult = SaveFile.FileName
@@ -446,8 +450,9 @@ Partial Public Class Form1
     '-----------------------------------------------------------------------
     Private Sub btnConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConvert.Click
 
-        ' The action button stays disabled for the whole job, so a click handled during DoEvents
-        ' cannot start a second job on the same SID. Cancel is usable only while the job runs.
+        ' The wait cursor shows that a job or a cancel runs on SID. A click handled during its
+        ' DoEvents then starts no second job. Cancel is usable only while the job runs.
+        If Me.Cursor Is Cursors.WaitCursor Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         btnConvert.Enabled = False
         btnCancel1.Enabled = True
@@ -581,8 +586,9 @@ Partial Public Class Form1
         Me.Cursor = Cursors.Default
         'キャンセルボタンから呼ばれた場合は処理を終了します
         If CancelFlg = True Then
-            ' A run with CancelFlg set leaves btnConvert, btnCancel1 and lblStatus1 as they are;
-            ' only the cursor has been restored.
+            ' After a cancel the button can be used again; the cancel handler has disabled
+            ' btnCancel1 and shown the result.
+            btnConvert.Enabled = True
             Exit Sub
         End If
 
@@ -618,6 +624,7 @@ Partial Public Class Form1
 
         ' Same job flow as btnConvert_Click, except that a file list is built on SID before
         ' CombineExecute.
+        If Me.Cursor Is Cursors.WaitCursor Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         btnCombine.Enabled = False
         btnCancel2.Enabled = True
@@ -784,6 +791,7 @@ Partial Public Class Form1
         Me.Cursor = Cursors.Default
         'キャンセルボタンから呼ばれた場合は処理を終了します
         If CancelFlg = True Then
+            btnCombine.Enabled = True
             Exit Sub
         End If
 
@@ -815,6 +823,7 @@ Partial Public Class Form1
 
         ' Same job flow as btnConvert_Click, but no settings file is loaded or cleared before
         ' RotatePages.
+        If Me.Cursor Is Cursors.WaitCursor Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         btnRotate.Enabled = False
         btnCancel3.Enabled = True
@@ -919,6 +928,7 @@ Partial Public Class Form1
         Me.Cursor = Cursors.Default
         'キャンセルボタンから呼ばれた場合は処理を終了します
         If CancelFlg = True Then
+            btnRotate.Enabled = True
             Exit Sub
         End If
 

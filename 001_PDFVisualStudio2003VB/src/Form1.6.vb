@@ -22,9 +22,10 @@ Partial Public Class Form1
         Dim ErrCode As Integer
         Dim ErrMsg As String
 
+        ' While a job or a cancel runs (wait cursor), DoEvents still processes clicks; no second job
+        ' starts on the same session then.
+        If Me.Cursor Is System.Windows.Forms.Cursors.WaitCursor Then Exit Sub
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-        ' Disabling the start button stops a second job from starting on the same session, since
-        ' DoEvents in the polling loop still processes clicks.
         btnDelete.Enabled = False
         btnCancel4.Enabled = True
         lblStatus4.Text = ""
@@ -96,8 +97,9 @@ Partial Public Class Form1
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
         ' When the cancel handler ran, it has already reported the outcome, so this handler shows
-        ' nothing more.
+        ' nothing more and only enables its button again.
         If CancelFlg Then
+            btnDelete.Enabled = True
             Exit Sub
         End If
 
@@ -131,6 +133,7 @@ Partial Public Class Form1
         Dim ErrCode As Integer
         Dim ErrMsg As String
 
+        If Me.Cursor Is System.Windows.Forms.Cursors.WaitCursor Then Exit Sub
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         btnRemoveSecurity.Enabled = False
         btnCancel5.Enabled = True
@@ -195,6 +198,7 @@ Partial Public Class Form1
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
         If CancelFlg Then
+            btnRemoveSecurity.Enabled = True
             Exit Sub
         End If
 
@@ -223,9 +227,8 @@ Partial Public Class Form1
 
         SaveFile.Filter = "変換設定ファイル (*.pcf)|*.pcf"
         SaveFile.DefaultExt = "pcf"
-        SaveFile.ShowDialog()
-        ' The dialog result is not read. Only an empty file name stops the request.
-        If SaveFile.FileName = "" Then
+        ' A cancelled dialog or an empty file name stops the request.
+        If SaveFile.ShowDialog() <> DialogResult.OK Or SaveFile.FileName = "" Then
             Exit Sub
         End If
 
@@ -290,24 +293,27 @@ Partial Public Class Form1
             ElseIf sender Is Me.btnCancel5 Then
                 lblStatus5.Text = "キャンセル中．．．"
             End If
-            ' The result of this first check is not used. The loop below decides from Status
-            ' alone.
+            ' The result of this first check is not used. The loop below reads Status and its
+            ' own return code.
             awPDF.awPDF_CheckStatus(SID, Status, ConvQueue, ErrCode, ErrMsg)
-            ' Only status 10 ends this wait. Neither the return code nor any other status is
-            ' checked.
-            Do While Status <> 10
+            ' The wait ends when the job is cancelled (10), ended before the cancel took effect
+            ' (7 or 8), or the status check fails.
+            Do While Status <> 7 And Status <> 8 And Status <> 10 And iRet = 0
                 iRet = awPDF.awPDF_CheckStatus(SID, Status, ConvQueue, ErrCode, ErrMsg)
                 ' The job's polling loop sits lower on the stack and resumes only after this
-                ' handler returns. It then sees CancelFlg and exits without a message.
+                ' handler returns. After a cancel it then sees CancelFlg and exits without a
+                ' message.
                 Application.DoEvents()
             Loop
         Else
             Msg = "ErrCode : " & iRet.ToString() & vbCrLf
         End If
+        ' Unless the job was cancelled, its own handler goes on and reports how it ended.
+        CancelFlg = (iRet = 0 And Status = 10)
         Me.Cursor = System.Windows.Forms.Cursors.Default
         If Msg <> "" Then
             MsgBox("エラーが発生しました。" & vbCrLf & vbCrLf & Msg)
-        Else
+        ElseIf CancelFlg Then
             If sender Is Me.btnCancel1 Then
                 lblStatus1.Text = ""
             ElseIf sender Is Me.btnCancel2 Then
