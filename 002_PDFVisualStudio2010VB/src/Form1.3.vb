@@ -13,10 +13,10 @@ Partial Public Class Form1
         ' SID is set to -1 before the connect call, so no earlier session value is passed in.
         SID = -1
         Host = txtHost.Text
-        ' An empty port box leaves PortNo at 0. Any other non-numeric text makes CInt throw, and
-        ' nothing here catches it.
+        ' An empty port box, or text that is not a whole number in Integer range, leaves PortNo at 0,
+        ' and the connect call answers it with an error.
         If txtPortNo.Text <> "" Then
-            PortNo = CInt(txtPortNo.Text)
+            Integer.TryParse(txtPortNo.Text, PortNo)
         End If
         Res = awPDF_ConnectServerW(Host, PortNo, SID)
         ' Only a zero result enables the operation buttons. The cancel buttons are not touched
@@ -136,8 +136,8 @@ Partial Public Class Form1
             Me.OpenFile.Filter = "すべてのファイル (*.*)|*.*"
         End If
 
-        Me.OpenFile.ShowDialog()
-        ' An empty FileName ends here with no field changed.
+        ' A cancelled dialog or an empty FileName ends here with no field changed.
+        If Me.OpenFile.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         If OpenFile.FileName = "" Then Exit Sub
 
         ' The suggested output is the picked file with a .pdf extension, e.g. C:\docs\a.docx gives
@@ -219,7 +219,7 @@ Partial Public Class Form1
         Me.SaveFile.Filter = "PDFファイル (*.pdf)|*.pdf"
         ' DefaultExt adds .pdf when the user types a name with no extension.
         Me.SaveFile.DefaultExt = "pdf"
-        Me.SaveFile.ShowDialog()
+        If Me.SaveFile.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         If SaveFile.FileName = "" Then Exit Sub
         If sender Is btnRefSaveFile1 Then
             txtSaveFile1.Text = SaveFile.FileName
@@ -241,6 +241,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub btnConvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConvert.Click
         '［変換実行］ボタン押下処理
+        '処理中(ビジー状態)は、別の処理を開始しない。
+        If Me.Cursor Is System.Windows.Forms.Cursors.WaitCursor Then Exit Sub
         'マウスカーソルをビジー状態にする。
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
@@ -361,8 +363,8 @@ Partial Public Class Form1
 
         '１．マウスカーソルを戻す。
         Me.Cursor = System.Windows.Forms.Cursors.Default
-        ' If CancelFlg was set while DoEvents ran, nothing below runs: no message is shown and the
-        ' buttons and label are left as they stand.
+        ' If CancelFlg was set while DoEvents ran, no message is shown here and only the convert
+        ' button is enabled again; the cancel handler shows the result.
         If CancelFlg = False Then
             ' Res holds the last CheckStatus result here, or the ConvertToPDF result when polling
             ' never started. On 8037 no message is shown and the convert button stays disabled.
@@ -383,6 +385,8 @@ Partial Public Class Form1
                 btnCancel1.Enabled = False
                 lblStatus1.Text = ""
             End If
+        Else
+            btnConvert.Enabled = True
         End If
     End Sub
 
@@ -392,6 +396,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub btnCombine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCombine.Click
         '［ファイル結合］ボタン押下処理
+        '処理中(ビジー状態)は、別の処理を開始しない。
+        If Me.Cursor Is System.Windows.Forms.Cursors.WaitCursor Then Exit Sub
         'マウスカーソルをビジー状態にする。
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
@@ -580,10 +586,12 @@ Partial Public Class Form1
                         MsgBox("ファイル結合が完了しました。")
                     End If
                 End If
+                btnCombine.Enabled = True
+                btnCancel2.Enabled = False
+                lblStatus2.Text = ""
             End If
+        Else
             btnCombine.Enabled = True
-            btnCancel2.Enabled = False
-            lblStatus2.Text = ""
         End If
     End Sub
 
@@ -593,6 +601,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub btnRotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRotate.Click
         '［ページ回転］ボタン押下処理
+        '処理中(ビジー状態)は、別の処理を開始しない。
+        If Me.Cursor Is System.Windows.Forms.Cursors.WaitCursor Then Exit Sub
         'マウスカーソルをビジー状態にする。
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         btnRotate.Enabled = False
@@ -697,10 +707,12 @@ Partial Public Class Form1
                         MsgBox("ページ回転が完了しました。")
                     End If
                 End If
+                btnRotate.Enabled = True
+                btnCancel3.Enabled = False
+                lblStatus3.Text = ""
             End If
+        Else
             btnRotate.Enabled = True
-            btnCancel3.Enabled = False
-            lblStatus3.Text = ""
         End If
     End Sub
 
@@ -709,6 +721,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         '［ページ削除］ボタン押下処理
+        '処理中(ビジー状態)は、別の処理を開始しない。
+        If Me.Cursor Is System.Windows.Forms.Cursors.WaitCursor Then Exit Sub
         'マウスカーソルをビジー状態にする。
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         btnDelete.Enabled = False
@@ -806,6 +820,8 @@ Partial Public Class Form1
                 btnCancel4.Enabled = False
                 lblStatus4.Text = ""
             End If
+        Else
+            btnDelete.Enabled = True
         End If
     End Sub
 

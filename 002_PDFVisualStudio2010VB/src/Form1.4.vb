@@ -8,7 +8,7 @@ Partial Public Class Form1
     Public SID As Integer
     ''' <summary>
     ''' Set by the shared cancel handler and cleared when a job starts. When set, the job handler
-    ''' leaves the buttons, label and message boxes to the cancel handler.
+    ''' leaves the label and message boxes to the cancel handler and only enables its button again.
     ''' </summary>
     Public CancelFlg As Boolean
 
@@ -18,6 +18,8 @@ Partial Public Class Form1
     ''' cancelled, showing each state in lblStatus5.
     ''' </summary>
     Private Sub btnRemoveSecurity_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveSecurity.Click
+        '処理中(ビジー状態)は、別の処理を開始しない。
+        If Me.Cursor Is Cursors.WaitCursor Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Me.btnRemoveSecurity.Enabled = False
         Me.btnCancel5.Enabled = True
@@ -100,8 +102,8 @@ Partial Public Class Form1
             Msg = "ErrCode : " & Ret.ToString & vbCrLf
         End If
         Me.Cursor = Cursors.Default
-        ' After a cancel this handler changes nothing; the cancel handler shows its own result and
-        ' clears the label.
+        ' After a cancel this handler only enables its button again; the cancel handler shows its
+        ' own result and clears the label.
         If Me.CancelFlg = False Then
             If Ret = 8037 Then
                 Me.btnRemoveSecurity.Enabled = False
@@ -117,6 +119,8 @@ Partial Public Class Form1
                 Me.btnCancel5.Enabled = False
                 Me.lblStatus5.Text = ""
             End If
+        Else
+            Me.btnRemoveSecurity.Enabled = True
         End If
 
     End Sub
@@ -170,7 +174,7 @@ Partial Public Class Form1
         End If
 
         ' Set before the cancel call so the interrupted job handler skips its own result handling
-        ' when its loop returns.
+        ' when its loop returns, unless the job is found to have ended otherwise.
         Me.CancelFlg = True
 
         Dim Msg As String
@@ -196,20 +200,23 @@ Partial Public Class Form1
 
             '-- ステータス監視
             awPDF.awPDF_CheckStatusW(SID, Status, SvrQueue, ErrorCode, ErrorMsg)
-            ' Waits only for Status 10, the cancelled state; DoEvents keeps the form responsive
+            ' Waits for Status 10, the cancelled state, or 7 or 8 when the job ended before the
+            ' cancel took effect, or a failed status call; DoEvents keeps the form responsive
             ' meanwhile.
-            Do While Status <> 10
+            Do While Status <> 7 And Status <> 8 And Status <> 10 And Ret = 0
                 Ret = awPDF.awPDF_CheckStatusW(SID, Status, SvrQueue, ErrorCode, ErrorMsg)
                 Application.DoEvents()
             Loop
         Else
             Msg = "ErrCode : " & Ret.ToString & vbCrLf
         End If
+        ' Unless the job was cancelled, its own handler goes on and reports how it ended.
+        Me.CancelFlg = (Ret = 0 And Status = 10)
         Me.Cursor = Cursors.Default
 
         If Msg <> "" Then
             MsgBox("エラーが発生しました。" & vbCrLf & vbCrLf & Msg)
-        Else
+        ElseIf Me.CancelFlg Then
             If sender Is Me.btnCancel1 Then
                 Me.lblStatus1.Text = ""
             ElseIf sender Is Me.btnCancel2 Then

@@ -60,7 +60,7 @@ Module Module1
     End Function
     <DllImport("awPDF.dll")> Public Function awPDF_GetServerVersion(ByVal SessionID As Integer, ByRef ServerVersion As StringBuilder) As Long 'ライセンスマネージャーのバージョンを取得
     End Function
-    <DllImport("awPDF.dll")> Public Function awPDF_GetServerInterfaceVersion(ByVal SessionID As Integer, ByRef ServerInterfaceVersion As StringBuilder) As Long 'サーバーのインターフェースバージョンの取得
+    <DllImport("awPDF.dll")> Public Function awPDF_GetServerInterfaceVersion(ByVal SessionID As Integer, ByRef ServerInterfaceVersion As Integer) As Long 'サーバーのインターフェースバージョンの取得
     End Function
     <DllImport("awPDF.dll")> Public Function awPDF_GetServerDriverVersion(ByVal SessionID As Integer, ByRef ServerDriverVersion As StringBuilder) As Long 'サーバー内部のドライバーバージョンの取得
     End Function
