@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Drives a part's Form1 as a person would: shows it, reaches its controls by name, answers the
-''' file dialogs with the paths queued in Answers, and closes each message box after keeping its
+''' file dialogs with the paths queued in Answers (Nothing cancels the dialog), and closes each message box after keeping its
 ''' text in Messages. Also makes the PDF files that the tests work on, and reads results with qpdf.
 ''' </summary>
 Public Class FormDriver
@@ -88,8 +88,8 @@ Public Class FormDriver
                 Dim all = Descendants(f)
                 Dim answer = Answers.Dequeue()
                 f.BeginInvoke(Sub()
-                                  all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = answer
-                                  all.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                                  If answer IsNot Nothing Then all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = answer
+                                  all.OfType(Of Button)().First(Function(b) If(answer Is Nothing, b.Text = "Cancel", b.Text = "Open" OrElse b.Text = "Save")).PerformClick()
                               End Sub)
             End If
         Next

@@ -46,12 +46,16 @@ Public MustInherit Class PartTests
     End Sub
 
     <Fact>
-    Public Sub ConnectToAHostThatDoesNotResolveShowsTheError()
+    Public Sub ConnectToAHostThatDoesNotResolveOrAPortThatIsNoNumberShowsTheError()
         D.SetText("txtHost", "no-such-host.invalid")
         D.SetText("txtPortNo", "8080")
         AssertError(D.ClickForMessage("btnConnect"))
         Assert.True(D.Item(Of Control)("txtHost").Enabled)
         Assert.False(D.Item(Of Control)("btnConvert").Enabled)
+        D.SetText("txtHost", "localhost")
+        D.SetText("txtPortNo", "80a")
+        AssertError(D.ClickForMessage("btnConnect"))
+        Assert.True(D.Item(Of Control)("btnConnect").Enabled)
     End Sub
 
     <Fact>
@@ -94,6 +98,10 @@ Public MustInherit Class PartTests
         D.Click("cbConfigFile1")
         D.Click("btnRefConfig1")
         Assert.Equal(doc, D.Text("txtConfigFile1"))
+        D.Answers.Enqueue(Nothing)
+        D.Click("btnRefTarget4")
+        Assert.Equal("", D.Text("txtTargetFile4"))
+        Assert.Equal("", D.Text("txtSaveFile4"))
     End Sub
 
     <Fact>
@@ -101,6 +109,9 @@ Public MustInherit Class PartTests
         D.Answers.Enqueue(D.PathOf("out.pdf"))
         D.Click("btnRefSaveFile4")
         Assert.Equal(D.PathOf("out.pdf"), D.Text("txtSaveFile4"))
+        D.Answers.Enqueue(Nothing)
+        D.Click("btnRefSaveFile5")
+        Assert.Equal("", D.Text("txtSaveFile5"))
     End Sub
 
     <Fact>
@@ -110,6 +121,8 @@ Public MustInherit Class PartTests
         IO.File.WriteAllText(doc, "Hello")
         D.SetText("txtTargetFile1", doc)
         D.SetText("txtSaveFile1", D.PathOf("letter.pdf"))
+        ' Another job's button does nothing while this one runs.
+        D.WhenThen(Function() D.Text("lblStatus1") = "変換中. . .", Sub() D.Click("btnCombine"))
         Assert.Equal("PDF変換が完了しました。", D.ClickForMessage("btnConvert"))
         Assert.StartsWith("0:1", FormDriver.Qpdf("--show-npages", D.PathOf("letter.pdf")))
         Assert.True(D.Item(Of Control)("btnConvert").Enabled)
@@ -224,6 +237,7 @@ Public MustInherit Class PartTests
         Assert.Equal("キャンセルが完了しました。", D.ClickForMessage("btnConvert"))
         Assert.False(IO.File.Exists(D.PathOf("long.pdf")))
         Assert.Equal("", D.Text("lblStatus1"))
+        Assert.True(D.Item(Of Control)("btnConvert").Enabled)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -247,5 +261,16 @@ Public Class Part002Tests
     Inherits PartTests
     Public Sub New()
         MyBase.New(New PDF変換サンプル_VisualStudio2010VB_.Form1())
+    End Sub
+
+    <Fact>
+    Public Sub Module1ReadsTheServerInterfaceVersion()
+        D.SetText("txtHost", "localhost")
+        D.SetText("txtPortNo", "8080")
+        D.Click("btnConnect")
+        Dim args As Object() = {D.Item(Of Integer)("SID"), Nothing}
+        Dim module1 = D.Form.GetType().Assembly.GetType("PDF変換サンプル_VisualStudio2010VB_.Module1")
+        Assert.Equal(0L, module1.GetMethod("awPDF_GetServerInterfaceVersion").Invoke(Nothing, args))
+        Assert.Contains("サーバーインターフェースバージョン：" & args(1).ToString(), D.Text("lblServerInfo"))
     End Sub
 End Class
