@@ -11,7 +11,7 @@ Public MustInherit Class PartTests
         D = New FormDriver(form)
     End Sub
 
-    Private Sub Connect()
+    Protected Sub Connect()
         D.SetText("txtHost", "localhost")
         D.SetText("txtPortNo", "8080")
         D.Click("btnConnect")
@@ -265,9 +265,7 @@ Public Class Part002Tests
 
     <Fact>
     Public Sub Module1ReadsTheServerInterfaceVersion()
-        D.SetText("txtHost", "localhost")
-        D.SetText("txtPortNo", "8080")
-        D.Click("btnConnect")
+        Connect()
         Dim args As Object() = {D.Item(Of Integer)("SID"), Nothing}
         Dim module1 = D.Form.GetType().Assembly.GetType("PDF変換サンプル_VisualStudio2010VB_.Module1")
         Assert.Equal(0L, module1.GetMethod("awPDF_GetServerInterfaceVersion").Invoke(Nothing, args))
