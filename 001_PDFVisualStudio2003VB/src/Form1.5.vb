@@ -124,7 +124,7 @@ Partial Public Class Form1
             btnGetServerSetting.Enabled = True  ' PDF変換エンジンの情報取得ボタン使用可
 
             '接続に成功した場合、PDF変換エンジンの情報を取得(接続中)
-            Call GetServerLibraryInfo(1, CLng(SID))
+            Call GetServerLibraryInfo(1, SID)
 
         End If
 

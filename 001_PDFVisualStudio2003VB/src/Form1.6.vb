@@ -32,7 +32,7 @@ Partial Public Class Form1
         CancelFlg = False
 
         ' Status starts at 0 so the polling loop runs at least once.
-        Status = 0
+        Status = AWPDF_UNINITIALIZED
         ' -1 means no queue count yet. Only a positive count is shown in the label.
         ConvQueue = -1
         ErrCode = 0
@@ -41,41 +41,41 @@ Partial Public Class Form1
 
         ' A non-zero return means the job was not accepted, so no polling happens.
         iRet = awPDF.awPDF_DeletePages(Me.SID, txtTargetFile4.Text, txtSaveFile4.Text, cbOverWrite4.Checked, txtPageRange4.Text, txtDeletePassword.Text, cbRemoveSecurity4.Checked)
-        If iRet = 0 Then
+        If iRet = awConst.AWPDF_SUCCESS Then
             '//ステータス確認
-            Do While Status <> 7 And Status <> 8 And Status <> 10
+            Do While Status <> AWPDF_COMPLETE And Status <> AWPDF_ABEND And Status <> AWPDF_CANCEL_COMPLETE
                 ' Polling stops on status 7, 8 or 10. There is no delay between calls.
                 iRet = awPDF.awPDF_CheckStatus(Me.SID, Status, ConvQueue, ErrCode, ErrMsg)
-                If iRet = 0 Then
-                    If Status = 0 Then
+                If iRet = awConst.AWPDF_SUCCESS Then
+                    If Status = AWPDF_UNINITIALIZED Then
                         lblStatus4.Text = "初期化済み"
-                    ElseIf Status = 1 Then
+                    ElseIf Status = AWPDF_WAIT Then
                         lblStatus4.Text = "送信待ち"
-                    ElseIf Status = 2 Then
+                    ElseIf Status = AWPDF_SENDING Then
                         lblStatus4.Text = "送信中. . ."
-                    ElseIf Status = 3 Then
+                    ElseIf Status = AWPDF_QUEUE Then
                         If ConvQueue > 0 Then
                             lblStatus4.Text = "変換待ち（" & ConvQueue.ToString() & "件）"
                         Else
                             lblStatus4.Text = "変換待ち"
                         End If
-                    ElseIf Status = 4 Then
+                    ElseIf Status = AWPDF_PROCESSING Then
                         lblStatus4.Text = "変換中. . ."
-                    ElseIf Status = 5 Then
+                    ElseIf Status = AWPDF_CONVERTED Then
                         lblStatus4.Text = "変換完了"
-                    ElseIf Status = 6 Then
+                    ElseIf Status = AWPDF_RECEIVING Then
                         lblStatus4.Text = "受信中. . ."
-                    ElseIf Status = 7 Then
+                    ElseIf Status = AWPDF_COMPLETE Then
                         lblStatus4.Text = "完了"
-                    ElseIf Status = 8 Then
+                    ElseIf Status = AWPDF_ABEND Then
                         '//エラー発生
                         Msg = "ErrCode : " & ErrCode.ToString() & vbCrLf
                         ' Status 8 leaves the label unchanged. The server's error code and text
                         ' become the message shown after the loop.
                         Msg = Msg & ErrMsg.ToString()
-                    ElseIf Status = 9 Then
+                    ElseIf Status = AWPDF_CANCEL_REQUEST Then
                         lblStatus4.Text = "キャンセル中．．．"
-                    ElseIf Status = 10 Then
+                    ElseIf Status = AWPDF_CANCEL_COMPLETE Then
                         lblStatus4.Text = "キャンセル済"
                     End If
                     ' Lets the form repaint and handle cancel clicks during the loop. The cancel
@@ -113,7 +113,7 @@ Partial Public Class Form1
         Else
             If Msg <> "" Then
                 MsgBox("エラーが発生しました。" & vbCrLf & vbCrLf & Msg)
-            ElseIf Status <> 10 Then
+            ElseIf Status <> AWPDF_CANCEL_COMPLETE Then
                 ' The success message is skipped when the loop ended on status 10.
                 MsgBox("ページ削除が完了しました。")
             End If
@@ -140,7 +140,7 @@ Partial Public Class Form1
         lblStatus5.Text = ""
         CancelFlg = False
 
-        Status = 0
+        Status = AWPDF_UNINITIALIZED
         ConvQueue = -1
         ErrCode = 0
         ErrMsg = ""
@@ -149,38 +149,38 @@ Partial Public Class Form1
         ' Same polling and reporting as page deletion, using the lblStatus5 and btnCancel5
         ' controls.
         iRet = awPDF.awPDF_RemoveSecurity(Me.SID, txtTargetFile5.Text, txtSaveFile5.Text, cbOverWrite5.Checked, txtSecurityPassword.Text)
-        If iRet = 0 Then
+        If iRet = awConst.AWPDF_SUCCESS Then
             '//ステータス確認
-            Do While Status <> 7 And Status <> 8 And Status <> 10
+            Do While Status <> AWPDF_COMPLETE And Status <> AWPDF_ABEND And Status <> AWPDF_CANCEL_COMPLETE
                 iRet = awPDF.awPDF_CheckStatus(Me.SID, Status, ConvQueue, ErrCode, ErrMsg)
-                If iRet = 0 Then
-                    If Status = 0 Then
+                If iRet = awConst.AWPDF_SUCCESS Then
+                    If Status = AWPDF_UNINITIALIZED Then
                         lblStatus5.Text = "初期化済み"
-                    ElseIf Status = 1 Then
+                    ElseIf Status = AWPDF_WAIT Then
                         lblStatus5.Text = "送信待ち"
-                    ElseIf Status = 2 Then
+                    ElseIf Status = AWPDF_SENDING Then
                         lblStatus5.Text = "送信中. . ."
-                    ElseIf Status = 3 Then
+                    ElseIf Status = AWPDF_QUEUE Then
                         If ConvQueue > 0 Then
                             lblStatus5.Text = "変換待ち（" & ConvQueue.ToString() & "件）"
                         Else
                             lblStatus5.Text = "変換待ち"
                         End If
-                    ElseIf Status = 4 Then
+                    ElseIf Status = AWPDF_PROCESSING Then
                         lblStatus5.Text = "変換中. . ."
-                    ElseIf Status = 5 Then
+                    ElseIf Status = AWPDF_CONVERTED Then
                         lblStatus5.Text = "変換完了"
-                    ElseIf Status = 6 Then
+                    ElseIf Status = AWPDF_RECEIVING Then
                         lblStatus5.Text = "受信中. . ."
-                    ElseIf Status = 7 Then
+                    ElseIf Status = AWPDF_COMPLETE Then
                         lblStatus5.Text = "完了"
-                    ElseIf Status = 8 Then
+                    ElseIf Status = AWPDF_ABEND Then
                         '//エラー発生
                         Msg = "ErrCode : " & ErrCode.ToString() & vbCrLf
                         Msg = Msg & ErrMsg.ToString()
-                    ElseIf Status = 9 Then
+                    ElseIf Status = AWPDF_CANCEL_REQUEST Then
                         lblStatus5.Text = "キャンセル中．．．"
-                    ElseIf Status = 10 Then
+                    ElseIf Status = AWPDF_CANCEL_COMPLETE Then
                         lblStatus5.Text = "キャンセル済"
                     End If
                     Application.DoEvents()
@@ -210,7 +210,7 @@ Partial Public Class Form1
         Else
             If Msg <> "" Then
                 MsgBox("エラーが発生しました。" & vbCrLf & vbCrLf & Msg)
-            ElseIf Status <> 10 Then
+            ElseIf Status <> AWPDF_CANCEL_COMPLETE Then
                 MsgBox("セキュリティ解除が完了しました。")
             End If
             btnRemoveSecurity.Enabled = True
@@ -237,7 +237,7 @@ Partial Public Class Form1
         ' The UI waits here until the call returns. A non-zero return is shown as the error code.
         iRet = awPDF.awPDF_GetServerSetting(Me.SID, FileName)
         Me.Cursor = System.Windows.Forms.Cursors.Default
-        If iRet <> 0 Then
+        If iRet <> awConst.AWPDF_SUCCESS Then
             MsgBox("エラーが発生しました。" & vbCrLf & vbCrLf & "ErrCode : " & iRet.ToString())
         Else
             ' Doubled quotes put the path in quotes, e.g. "C:\a.pcf"に保存されました。
@@ -273,7 +273,7 @@ Partial Public Class Form1
         ' message.
         CancelFlg = True
 
-        Status = 0
+        Status = AWPDF_UNINITIALIZED
         ConvQueue = -1
         ErrCode = 0
         ErrMsg = ""
@@ -281,7 +281,7 @@ Partial Public Class Form1
 
         ' Cancels whatever job is running on the shared session, whichever button was pressed.
         iRet = awPDF.awPDF_ConvertCancel(SID, Status)
-        If iRet = 0 Then
+        If iRet = awConst.AWPDF_SUCCESS Then
             If sender Is Me.btnCancel1 Then
                 lblStatus1.Text = "キャンセル中．．．"
             ElseIf sender Is Me.btnCancel2 Then
@@ -298,7 +298,7 @@ Partial Public Class Form1
             awPDF.awPDF_CheckStatus(SID, Status, ConvQueue, ErrCode, ErrMsg)
             ' The wait ends when the job is cancelled (10), ended before the cancel took effect
             ' (7 or 8), or the status check fails.
-            Do While Status <> 7 And Status <> 8 And Status <> 10 And iRet = 0
+            Do While Status <> AWPDF_COMPLETE And Status <> AWPDF_ABEND And Status <> AWPDF_CANCEL_COMPLETE And iRet = awConst.AWPDF_SUCCESS
                 iRet = awPDF.awPDF_CheckStatus(SID, Status, ConvQueue, ErrCode, ErrMsg)
                 ' The job's polling loop sits lower on the stack and resumes only after this
                 ' handler returns. After a cancel it then sees CancelFlg and exits without a
@@ -309,7 +309,7 @@ Partial Public Class Form1
             Msg = "ErrCode : " & iRet.ToString() & vbCrLf
         End If
         ' Unless the job was cancelled, its own handler goes on and reports how it ended.
-        CancelFlg = (iRet = 0 And Status = 10)
+        CancelFlg = (iRet = awConst.AWPDF_SUCCESS And Status = AWPDF_CANCEL_COMPLETE)
         Me.Cursor = System.Windows.Forms.Cursors.Default
         If Msg <> "" Then
             MsgBox("エラーが発生しました。" & vbCrLf & vbCrLf & Msg)

@@ -178,14 +178,14 @@ Partial Public Class Form1
         'awPDF_GetHost、awPDF_GetMaxFileSize、awPDF_GetPortNoはセッションが必要
         'セッションが無い場合も可能性があるため、パラメータ追加
         '
-        Dim sWork As String
-        Dim nCount As Integer
+        Dim sHost As String
+        Dim nRet As Integer
         Dim i As Integer
 
-        Dim nWork As Integer
-        Dim nWork2 As Integer
+        Dim nMaxFileSize As Integer
+        Dim nPortNo As Integer
         Dim sCADVer As String
-        Dim sCADDefaultColorMode As Integer
+        Dim nCADDefaultColorMode As Integer
         Dim sDriverVer As String
         Dim nServerInterfaceVer As Integer
         Dim sServerVer As String
@@ -205,58 +205,58 @@ Partial Public Class Form1
         ' with exactly eight entries, one per query, whether each succeeded or failed.
         If Flg = 1 Then
             ' The host name is displayed as returned and is not checked here.
-            nCount = awPDF_GetHost(SessionID, sWork)
-            If nCount = 0 Then
-                alString.Add("ホスト名：" & sWork)
+            nRet = awPDF_GetHost(SessionID, sHost)
+            If nRet = awConst.AWPDF_SUCCESS Then
+                alString.Add("ホスト名：" & sHost)
             Else
-                alString.Add("ホスト名：取得に失敗しました。 ErrCode：" & nCount.ToString)
+                alString.Add("ホスト名：取得に失敗しました。 ErrCode：" & nRet.ToString)
             End If
-            nCount = awPDF_GetPortNo(SessionID, nWork2)
-            If nCount = 0 Then
-                alString.Add("ポート番号：" & nWork2.ToString)
+            nRet = awPDF_GetPortNo(SessionID, nPortNo)
+            If nRet = awConst.AWPDF_SUCCESS Then
+                alString.Add("ポート番号：" & nPortNo.ToString)
             Else
-                alString.Add("ポート番号：取得に失敗しました。 ErrCode：" & nCount.ToString)
+                alString.Add("ポート番号：取得に失敗しました。 ErrCode：" & nRet.ToString)
             End If
             ' The size is shown as the raw integer returned, with no unit conversion.
-            nCount = awPDF_GetMaxFileSize(SessionID, nWork)
-            If nCount = 0 Then
-                alString.Add("最大ファイルサイズ：" & nWork.ToString)
+            nRet = awPDF_GetMaxFileSize(SessionID, nMaxFileSize)
+            If nRet = awConst.AWPDF_SUCCESS Then
+                alString.Add("最大ファイルサイズ：" & nMaxFileSize.ToString)
             Else
-                alString.Add("最大ファイルサイズ：取得に失敗しました。 ErrCode：" & nCount.ToString)
+                alString.Add("最大ファイルサイズ：取得に失敗しました。 ErrCode：" & nRet.ToString)
             End If
 
-            nCount = awPDF_GetServerVersion(SessionID, sServerVer)
-            If nCount = 0 Then
+            nRet = awPDF_GetServerVersion(SessionID, sServerVer)
+            If nRet = awConst.AWPDF_SUCCESS Then
                 alString.Add("サーバーバージョン：" & sServerVer)
             Else
-                alString.Add("サーバーバージョン：取得に失敗しました。 ErrCode：" & nCount.ToString)
+                alString.Add("サーバーバージョン：取得に失敗しました。 ErrCode：" & nRet.ToString)
             End If
-            nCount = awPDF_GetServerInterfaceVersion(SessionID, nServerInterfaceVer)
-            If nCount = 0 Then
+            nRet = awPDF_GetServerInterfaceVersion(SessionID, nServerInterfaceVer)
+            If nRet = awConst.AWPDF_SUCCESS Then
                 alString.Add("サーバーインターフェースバージョン：" & nServerInterfaceVer.ToString)
             Else
-                alString.Add("サーバーインターフェースバージョン：取得に失敗しました。 ErrCode：" & nCount.ToString)
+                alString.Add("サーバーインターフェースバージョン：取得に失敗しました。 ErrCode：" & nRet.ToString)
             End If
-            nCount = awPDF_GetServerDriverVersion(SessionID, sDriverVer)
-            If nCount = 0 Then
+            nRet = awPDF_GetServerDriverVersion(SessionID, sDriverVer)
+            If nRet = awConst.AWPDF_SUCCESS Then
                 alString.Add("ドライババージョン：" & sDriverVer)
             Else
-                alString.Add("ドライババージョン：取得に失敗しました。 ErrCode：" & nCount.ToString)
+                alString.Add("ドライババージョン：取得に失敗しました。 ErrCode：" & nRet.ToString)
             End If
 
-            nCount = awPDF_GetServerCADVersion(SessionID, sCADVer)
-            If nCount = 0 Then
+            nRet = awPDF_GetServerCADVersion(SessionID, sCADVer)
+            If nRet = awConst.AWPDF_SUCCESS Then
                 alString.Add("CADバージョン：" & sCADVer)
             Else
-                alString.Add("CADバージョン：取得に失敗しました。 ErrCode：" & nCount.ToString)
+                alString.Add("CADバージョン：取得に失敗しました。 ErrCode：" & nRet.ToString)
             End If
 
             ' The color mode is an integer code and is displayed as a number, not a name.
-            nCount = awPDF_GetServerCADDefaultColorMode(SessionID, sCADDefaultColorMode)
-            If nCount = 0 Then
-                alString.Add("CADデフォルトカラーモード：" & sCADDefaultColorMode.ToString)
+            nRet = awPDF_GetServerCADDefaultColorMode(SessionID, nCADDefaultColorMode)
+            If nRet = awConst.AWPDF_SUCCESS Then
+                alString.Add("CADデフォルトカラーモード：" & nCADDefaultColorMode.ToString)
             Else
-                alString.Add("CADデフォルトカラーモード：取得に失敗しました。 ErrCode：" & nCount.ToString)
+                alString.Add("CADデフォルトカラーモード：取得に失敗しました。 ErrCode：" & nRet.ToString)
             End If
 
             ' The separator is added only once the label already holds text, so the first entry
@@ -278,18 +278,18 @@ Partial Public Class Form1
 
         ' The library queries take no session, so they run for every Flg value and work even when
         ' no server connection exists.
-        nCount = awPDF_GetLibraryVersion(sLibraryVer)
-        If nCount = 0 Then
+        nRet = awPDF_GetLibraryVersion(sLibraryVer)
+        If nRet = awConst.AWPDF_SUCCESS Then
             alString.Add("ライブラリバージョン：" & sLibraryVer)
         Else
-            alString.Add("ライブラリバージョン：取得に失敗しました。 ErrCode：" & nCount.ToString)
+            alString.Add("ライブラリバージョン：取得に失敗しました。 ErrCode：" & nRet.ToString)
         End If
 
-        nCount = awPDF_GetLibraryInterfaceVersion(nLibraryInterfaceVer)
-        If nCount = 0 Then
+        nRet = awPDF_GetLibraryInterfaceVersion(nLibraryInterfaceVer)
+        If nRet = awConst.AWPDF_SUCCESS Then
             alString.Add("ライブラリインターフェースバージョン：" & nLibraryInterfaceVer.ToString)
         Else
-            alString.Add("ライブラリインターフェースバージョン：取得に失敗しました。 ErrCode：" & nCount.ToString)
+            alString.Add("ライブラリインターフェースバージョン：取得に失敗しました。 ErrCode：" & nRet.ToString)
         End If
 
         ' Same join rule as the server label. The library list always has two entries, so the
