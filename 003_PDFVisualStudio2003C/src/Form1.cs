@@ -1608,7 +1608,7 @@ namespace PDFVisualStudio2003C
     // 情報の1項目(「名前：値」または「名前：取得に失敗しました。 ErrCode：nnn」)
     private static string InfoEntry(string name, int ret, object value)
     {
-      return name + "：" + (ret == 0 ? value : "取得に失敗しました。 ErrCode：" + ret);
+      return name + "：" + (ret == awConst.AWPDF_SUCCESS ? value : "取得に失敗しました。 ErrCode：" + ret);
     }
 
     // フォームの読み込み時
@@ -1881,7 +1881,7 @@ namespace PDFVisualStudio2003C
     {
       Label lblStatus = sender == btnCancel1 ? lblStatus1 : sender == btnCancel2 ? lblStatus2
         : sender == btnCancel3 ? lblStatus3 : sender == btnCancel4 ? lblStatus4 : lblStatus5;
-      int status = 0, queue = -1, errCode = 0;
+      int status = awConst.AWPDF_UNINITIALIZED, queue = -1, errCode = 0;
       string errMsg = "";
       Cursor = Cursors.WaitCursor;
       ((Button)sender).Enabled = false;

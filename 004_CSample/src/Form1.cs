@@ -1867,7 +1867,7 @@ namespace C_Sample
             string name = ((Control)sender).Name;
             Label status = name == "btnCancel1" ? lblStatus1 : name == "btnCancel2" ? lblStatus2
                 : name == "btnCancel3" ? lblStatus3 : name == "btnCancel4" ? lblStatus4 : lblStatus5;
-            int jobStatus = 0, queue = -1, errCode = 0;
+            int jobStatus = awConst.AWPDF_UNINITIALIZED, queue = -1, errCode = 0;
             string errMsg = "";
 
             Cursor = Cursors.WaitCursor;
