@@ -78,9 +78,9 @@ Partial Public Class Form1
             Dim strHostName As String = ""
             Dim intPortNo As Integer = 0
             Dim intMaxFileSize As Integer = 0
-            Dim strServerVerison As String = ""
-            Dim intServerInterfaceVerison As Integer = 0
-            Dim intServerDriverVersion As String = ""
+            Dim strServerVersion As String = ""
+            Dim intServerInterfaceVersion As Integer = 0
+            Dim strServerDriverVersion As String = ""
             Dim strCADVersion As String = ""
             Dim intCADDefaultColorMode As Integer = 0
 
@@ -109,23 +109,23 @@ Partial Public Class Form1
                 Sysinfo.Add("最大ファイルサイズ：取得に失敗しました。 ErrCode：" & Ret.ToString)
             End If
             'サーバーアプリバージョン
-            Ret = awPDF.awPDF_GetServerVersionW(SessionID, strServerVerison)
+            Ret = awPDF.awPDF_GetServerVersionW(SessionID, strServerVersion)
             If Ret = 0 Then
-                Sysinfo.Add("サーバーバージョン：" & strServerVerison)
+                Sysinfo.Add("サーバーバージョン：" & strServerVersion)
             Else
                 Sysinfo.Add("サーバーバージョン：取得に失敗しました。 ErrCode：" & Ret.ToString)
             End If
             'サーバーインターフェースバージョン
-            Ret = awPDF.awPDF_GetServerInterfaceVersion(SessionID, intServerInterfaceVerison)
+            Ret = awPDF.awPDF_GetServerInterfaceVersion(SessionID, intServerInterfaceVersion)
             If Ret = 0 Then
-                Sysinfo.Add("サーバーインターフェースバージョン：" & intServerInterfaceVerison.ToString)
+                Sysinfo.Add("サーバーインターフェースバージョン：" & intServerInterfaceVersion.ToString)
             Else
                 Sysinfo.Add("サーバーインターフェースバージョン：取得に失敗しました。 ErrCode：" & Ret.ToString)
             End If
             'ドライババージョン
-            Ret = awPDF.awPDF_GetServerDriverVersionW(SessionID, intServerDriverVersion)
+            Ret = awPDF.awPDF_GetServerDriverVersionW(SessionID, strServerDriverVersion)
             If Ret = 0 Then
-                Sysinfo.Add("ドライババージョン：" & intServerDriverVersion)
+                Sysinfo.Add("ドライババージョン：" & strServerDriverVersion)
             Else
                 Sysinfo.Add("ドライババージョン：取得に失敗しました。 ErrCode：" & Ret.ToString)
             End If
