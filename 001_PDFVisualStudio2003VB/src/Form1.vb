@@ -1,3 +1,6 @@
+Option Strict Off
+Option Explicit On
+
 Imports System.Runtime.InteropServices
 
 Imports awpdf214.awPDF

@@ -1,8 +1,0 @@
-Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
-#Region " Windows フォーム デザイナで生成されたコード "
-
-#End Region
-
-End Class
