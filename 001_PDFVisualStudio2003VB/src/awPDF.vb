@@ -53,7 +53,7 @@ Module awPDF
         ByRef Status As Integer, ByRef ServerQueue As Integer, ByRef ErrorCode As Integer, <MarshalAs(UnmanagedType.LPStr)> ByRef ErrorMsg As String) As Integer
 
     ''' <summary>
-    ''' Status is ByRef. The form then polls awPDF_CheckStatus until Status is 10.
+    ''' Status is ByRef. The form then polls awPDF_CheckStatus until Status is 10, or 7 or 8 when the job ended first.
     ''' </summary>
     Public Declare Function awPDF_ConvertCancel Lib "awPDF.dll" (ByVal SessionID As Integer, _
         ByRef Status As Integer) As Integer
