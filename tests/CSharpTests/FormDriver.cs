@@ -166,6 +166,9 @@ namespace CSharpTests
             Waiter.Stop();
             Form.Close();
             Directory.Delete(Dir, true);
+            // Mono runs finalizers on a thread of its own: let this test's run now, not during the next test's job.
+            GC.Collect();
+            GC.WaitForPendingFinalizers();
         }
     }
 }

@@ -141,5 +141,8 @@ Public Class FormDriver
         Waiter.Stop()
         Form.Close()
         IO.Directory.Delete(Dir, True)
+        ' Mono runs finalizers on a thread of its own: let this test's run now, not during the next test's job.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 End Class
